@@ -169,6 +169,8 @@ Module Core
             ' ffmpeg is expected in the EncoderEngine folder beside the executable; Process.Start
             ' throws if it is not there.
             ffmpeg.StartInfo.FileName = My.Application.Info.DirectoryPath & "\EncoderEngine\ffmpeg.exe"
+            ' Without the shell the arguments reach ffmpeg as written.
+            ffmpeg.StartInfo.UseShellExecute = False
             ' Seeks 3 seconds into the video and writes one frame, scaled to 100x50, through the
             ' image2 format.
             ffmpeg.StartInfo.Arguments = "-i """ & inputFile & """ -f image2 -ss 3 -vframes 1 -s 100x50 """ & outputfile & """"
@@ -190,10 +192,7 @@ Module Core
         Dim FileName As String
         Try
             'For some reason, we have to make sure all the items are removed before continuing
-            Dim lvitem As ListViewItem
-            For Each lvitem In Form1.lsvPSPFiles.Items
-                lvitem.Remove()
-            Next
+            Form1.lsvPSPFiles.Items.Clear()
 
             'Finds all .mp4 files in the PSP-VIDEO directory and loads them into the list
             Dim FileNameNoExt As String
@@ -227,12 +226,12 @@ Module Core
 
                         'Look for an existing thumbnail, if no thumbnail exists extract a frame from the video
                         Try
-                            ' Image.FromFile keeps the jpg open while the image lives, so cached
+                            ' The image keeps its stream on the jpg open while it lives, so cached
                             ' thumbnails stay locked while they are listed. The cache is keyed
                             ' only by the name without extension, so two videos with the same name
                             ' in different subfolders share one jpg. A missing jpg throws here and
                             ' is generated below.
-                            .FileThumbnails.Images.Add(FileNameNoExt, Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & FileNameNoExt & ".jpg"))
+                            .FileThumbnails.Images.Add(FileNameNoExt, Image.FromStream(File.OpenRead(My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & FileNameNoExt & ".jpg")))
                             lvwitm.ImageKey = FileNameNoExt
                         Catch ex As Exception
                             Dim thumbnailLocation As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & FileNameNoExt & ".jpg"
@@ -241,7 +240,7 @@ Module Core
 
                             ' If ffmpeg wrote no file, this throws, and the outer handler reports
                             ' the error for this video and moves on to the next one.
-                            .FileThumbnails.Images.Add(FileNameNoExt, Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & FileNameNoExt & ".jpg"))
+                            .FileThumbnails.Images.Add(FileNameNoExt, Image.FromStream(File.OpenRead(My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & FileNameNoExt & ".jpg")))
                             lvwitm.ImageKey = FileNameNoExt
                         End Try
                         lvwitm.SubItems.AddRange(New String() {FileNameNoExt, System.IO.Path.GetExtension(FullyQualifiedLocation), FileSize, FullyQualifiedLocation})
@@ -296,10 +295,7 @@ Module Core
         Dim FileName As String
         Try
             'For some reason, we have to make sure all the items are removed before continuing
-            Dim lvitem As ListViewItem
-            For Each lvitem In Form1.lsvLocalFiles.Items
-                lvitem.Remove()
-            Next
+            Form1.lsvLocalFiles.Items.Clear()
 
             'Load the encoded video files
             'Finds all .mp4 files in the encoded videos directory and loads them into the list
@@ -339,13 +335,13 @@ Module Core
                                 ' not beside the found video and not under the searched folder.
                                 ' When that load fails, a jpg is generated in the temp cache
                                 ' instead.
-                                .FileThumbnails.Images.Add(FileNameNoExt, Image.FromFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria PSP Video Converter\Encoded Videos\" & FileNameNoExt & ".THM"))
+                                .FileThumbnails.Images.Add(FileNameNoExt, Image.FromStream(File.OpenRead(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria PSP Video Converter\Encoded Videos\" & FileNameNoExt & ".THM")))
                             Catch ex As Exception
                                 Dim thumbnailLocation As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & FileNameNoExt & ".jpg"
 
                                 CreateVideoThumbnail(FullyQualifiedLocation,thumbnailLocation)
 
-                                .FileThumbnails.Images.Add(FileNameNoExt, Image.FromFile(thumbnailLocation))
+                                .FileThumbnails.Images.Add(FileNameNoExt, Image.FromStream(File.OpenRead(thumbnailLocation)))
                             End Try
                             ' Reached only when one of the two loads succeeded. If both fail, the
                             ' row is listed without an image.

@@ -219,7 +219,7 @@ Public Class Form1
                     ' The name without extension is both the thumbnail file name and the ImageList
                     ' key set on the item below.
                     Core.CreateVideoThumbnail(filename, My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & Path.GetFileNameWithoutExtension(filename) & ".jpg")
-                    FileThumbnails.Images.Add(NewFileName, Image.FromFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & NewFileName & ".jpg"))
+                    FileThumbnails.Images.Add(NewFileName, Image.FromStream(File.OpenRead(My.Computer.FileSystem.SpecialDirectories.Temp & "\rPSPfThumbs\" & NewFileName & ".jpg")))
 
                     lsvi = lsvLocalFiles.Items.Add("")
                     FileSize = My.Computer.FileSystem.GetFileInfo(filename).Length
@@ -257,9 +257,7 @@ Public Class Form1
                 cbxCopyToPSPOnDone.Visible = True
                 btnCopyToPSP.Visible = False
 
-                For Each item As ListViewItem In lsvLocalFiles.Items
-                    item.Remove()
-                Next
+                lsvLocalFiles.Items.Clear()
                 cmsLocalrefresh.Visible = False
                 cmsLocalDeleteFiles.Visible = False
                 cmsLocalSplitRefreshDelete.Visible = False
@@ -316,7 +314,7 @@ Public Class Form1
             ' The thumbnail and the .mp4 use the same base name, so the delete handlers can find
             ' the .THM beside the video.
             Core.CreateVideoThumbnail(lsvLocalFiles.FocusedItem.SubItems(4).Text, My.Computer.FileSystem.SpecialDirectories.MyDocuments & _
-                                      "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & Path.GetFileNameWithoutExtension(lsvLocalFiles.SelectedItems(i).SubItems(1).Text) & ".thm")
+                                      "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & Path.GetFileNameWithoutExtension(lsvLocalFiles.SelectedItems(i).SubItems(1).Text) & ".THM")
 
             m_Process.StartInfo.FileName = My.Application.Info.DirectoryPath & "\EncoderEngine\ffmpeg.exe"
 
@@ -594,11 +592,11 @@ Public Class Form1
                 ' deleted permanently, not sent to the recycle bin.
                 Try
                     For i As Integer = 0 To lsvLocalFiles.SelectedItems.Count - 1
-                        My.Computer.FileSystem.DeleteFile(lsvLocalFiles.SelectedItems(i).SubItems(4).Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        FileIO.FileSystem.DeleteFile(lsvLocalFiles.SelectedItems(i).SubItems(4).Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         ' A missing thumbnail must not stop the rest of the selection from being
                         ' deleted.
                         Try
-                            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvLocalFiles.SelectedItems(i).SubItems(1).Text & ".THM", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                            FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvLocalFiles.SelectedItems(i).SubItems(1).Text & ".THM", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Catch ex As Exception
 
                         End Try
@@ -645,9 +643,9 @@ Public Class Form1
             Try
                 Try
                     For i As Integer = 0 To lsvPSPFiles.SelectedItems.Count - 1
-                        My.Computer.FileSystem.DeleteFile(lsvPSPFiles.SelectedItems(i).SubItems(4).Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        FileIO.FileSystem.DeleteFile(lsvPSPFiles.SelectedItems(i).SubItems(4).Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Try
-                            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvPSPFiles.SelectedItems(i).SubItems(1).Text & ".THM", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                            FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvPSPFiles.SelectedItems(i).SubItems(1).Text & ".THM", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Catch ex As Exception
 
                         End Try
