@@ -59,7 +59,7 @@ Public Class CopyEngine
                 ' UICancelOption.DoNothing makes a cancel in the system dialog return normally
                 ' instead of throwing OperationCanceledException, so a cancelled copy still
                 ' reaches Return "OK".
-                My.Computer.FileSystem.CopyFile(FileLocation, FileDestination & FileName, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                FileIO.FileSystem.CopyFile(FileLocation, FileDestination & FileName, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
             Else
                 Throw New System.IO.FileNotFoundException
             End If

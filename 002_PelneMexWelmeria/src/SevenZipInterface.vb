@@ -30,6 +30,7 @@ Public Class SevenZipInterface
             Return "Fail"
         End Try
         ArchiveProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7za.exe"
+        ArchiveProcess.StartInfo.UseShellExecute = False
         Try
             ArchiveProcess.Start()
         Catch Ex As Exception
@@ -59,6 +60,7 @@ Public Class SevenZipInterface
             Return "Fail"
         End Try
         ExtractProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7za.exe"
+        ExtractProcess.StartInfo.UseShellExecute = False
         Try
             ExtractProcess.Start()
         Catch Ex As Exception
@@ -95,6 +97,7 @@ Public Class SevenZipInterface
             Return "Fail"
         End Try
         ArchiveProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7za.exe"
+        ArchiveProcess.StartInfo.UseShellExecute = False
         Try
             ArchiveProcess.Start()
         Catch Ex As Exception
@@ -135,6 +138,7 @@ Public Class SevenZipInterface
                 Return "Fail"
             End Try
             ArchiveProcess.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7za.exe"
+            ArchiveProcess.StartInfo.UseShellExecute = False
             Try
                 ArchiveProcess.Start()
             Catch Ex As Exception

@@ -20,6 +20,7 @@ Public Class UpdateCore
         UpdateFileName = "Update_" & CurrentVersionInteger & ".Update"
         UpdateFileURL = URLRoot & UpdateFileName
         Try
+            My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin")
             My.Computer.Network.DownloadFile(UpdateFileURL, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & UpdateFileName, URLUserName, URLPassword, SuppressDialogs, TimeOutValue, True)
         Catch ex As Exception
             XceptionHandler.Show(XceptionHandler.XceptionCodes.xxFileDownloadFailure, ApplicationName, False, SuppressDialogs, ex)
@@ -115,7 +116,7 @@ Public Class UpdateCore
             Return "Updater is Redirecting to Site"
         Else
             REM Cleanup
-            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Update_" & ApplicationVersionInteger & ".dat", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently) 'Remove the unneeded IO files
+            FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\Update.dat", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently) 'Remove the unneeded IO files
 
             If UpdateVersionInteger = ApplicationVersionInteger Then
                 If SuppressDialogs = False Then
@@ -131,7 +132,7 @@ Public Class UpdateCore
                     .RichTextBox1.LoadFile(UpdateDescription, RichTextBoxStreamType.RichText)
                 End With
                 Try
-                    My.Computer.FileSystem.DeleteFile(UpdateDescription,
+                    FileIO.FileSystem.DeleteFile(UpdateDescription,
                                                       Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs,
                                                       Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                 Catch ex As Exception

@@ -172,6 +172,8 @@ Public Class XceptionHandler
         ' before the cast to TraceEventType. The log text is "title - description", for example
         ' "File Missing - The specified file could not be found".
         My.Application.Log.WriteException(ExceptionInformation, CType(CInt(CStr(ErrorOutput(2))), TraceEventType), CStr(ErrorOutput(0)) & " - " & CStr(ErrorOutput(1)))
+        ' Mono does not flush the log file when the program ends, so the entry is written out now.
+        My.Application.Log.DefaultFileLogWriter.Flush()
         Return Nothing
     End Function
 

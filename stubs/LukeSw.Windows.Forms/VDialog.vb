@@ -74,15 +74,15 @@ Public Class VDialog
                 Window.Controls.Add(IconBox)
                 TextLeft = 56
             End If
-            Dim Instruction As New Label With {.Name = "MainInstruction", .AutoSize = True, .MaximumSize = New Size(360, 0),
-                .Font = New Font(Window.Font.FontFamily, 11.0!, FontStyle.Bold), .ForeColor = Color.Navy,
-                .Location = New Point(TextLeft, 12), .Text = MainInstruction}
+            Dim Instruction As New Label With {.Name = "MainInstruction", .Font = New Font(Window.Font.FontFamily, 11.0!, FontStyle.Bold),
+                .ForeColor = Color.Navy, .Location = New Point(TextLeft, 12), .Text = MainInstruction}
+            Instruction.Size = New Size(360, TextRenderer.MeasureText(MainInstruction & " ", Instruction.Font, New Size(360, 0), TextFormatFlags.WordBreak).Height + 4)
             Window.Controls.Add(Instruction)
-            Dim Details As New Label With {.Name = "Content", .AutoSize = True, .MaximumSize = New Size(360, 0),
-                .Location = New Point(TextLeft, Instruction.Top + Instruction.PreferredSize.Height + 10), .Text = Content}
+            Dim Details As New Label With {.Name = "Content", .Location = New Point(TextLeft, Instruction.Bottom + 6), .Text = Content}
+            Details.Size = New Size(360, TextRenderer.MeasureText(Content & " ", Details.Font, New Size(360, 0), TextFormatFlags.WordBreak).Height + 4)
             Window.Controls.Add(Details)
 
-            Dim ButtonTop As Integer = Math.Max(56, Details.Top + Details.PreferredSize.Height + 16)
+            Dim ButtonTop As Integer = Math.Max(56, Details.Bottom + 12)
             Dim ButtonRight As Integer = TextLeft + 360
             For Index As Integer = Buttons.Length - 1 To 0 Step -1
                 Dim Choice As VDialogButton = Buttons(Index)
