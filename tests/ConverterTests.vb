@@ -1,6 +1,17 @@
+Imports System.IO
+Imports GarleNex
 Imports GarleNex.My
 
 Public Class ConverterTests
+    Implements IDisposable
+
+    ''' <summary>Windows are closed on the thread that made them; Mono's finalizer cannot.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MyProject.Forms.Form1 = Nothing
+        MyProject.Forms.MiniPlayerControls = Nothing
+        MyProject.Forms.Options = Nothing
+        MyProject.Forms.VideoProperties = Nothing
+    End Sub
 
     <Fact>
     Public Sub BuildFileFormatJoinsTheChosenSettings()
@@ -14,6 +25,244 @@ Public Class ConverterTests
         End With
         Assert.Equal(" -y -i ""in.avi"" -s 320x240 -b 350k -r 30 -aspect 4:3 -ar 44100 -ab 128k -ac 2 -f psp ""out.mp4""",
                      Core.BuildFileFormat("in.avi", "out.mp4"))
+    End Sub
+
+    <Fact>
+    Public Sub BuildFileFormatAsksForEachMissingSettingAndKeepsItsDefault()
+        Dim Main As Form1 = ShowMain("")
+        For Each Choice As RadioButton In {Main.rdbRes320, Main.rdbRes480, Main.rdbLow, Main.rdbMedium, Main.rdbHigh, Main.rdbVeryHigh,
+                                           Main.rdbFPS15, Main.rdb30FPS, Main.rdb43, Main.rdb169, Main.rdb22Khz, Main.rdb44khz}
+            Choice.Checked = False
+        Next
+        Main.cbxBitRate.Text = "loud"
+        Using Answers As New Dialogs()
+            Assert.Equal(" -y -i ""a"" -s 0x0 -b 0k -r 0 -aspect  -ar 0 -ab 0k -ac 2 -f psp ""b""", Core.BuildFileFormat("a", "b"))
+            Assert.Equal({"Select video resolution", "Select video quality", "Select video framerate", "Select video aspect ratio",
+                          "Select audio rate", "Select a valid audio bitrate"}, Answers.Seen.Select(Function(Seen) Seen.Split(":"c)(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WelcomeBrowseTakesOnlyAVideoFolderAndLaterOrDoneHideThePanel()
+        Dim Psp As String = NewFolder("VIDEO")
+        Place("psp.mp4", Path.Combine(Psp, "welcome.mp4"))
+        Dim Other As String = NewFolder("Movies")
+        Dim Main As Form1 = ShowMain("")
+        Assert.True(Main.pnlWelcome.Visible)
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "OK"))
+            Main.dlgGetPSPVideoDir.SelectedPath = Other
+            Main.btnBrowse.PerformClick()
+            Assert.Contains("No Video Folder Found", Answers.Seen.Last())
+            Assert.Equal("", MySettings.Default.DefaultPSPVideoLocation)
+            Assert.False(Main.btnDone.Visible)
+
+            Main.dlgGetPSPVideoDir.SelectedPath = Psp
+            Main.btnBrowse.PerformClick()
+            MySettings.Default.Reload()
+            Assert.Equal(Psp, MySettings.Default.DefaultPSPVideoLocation)
+            Assert.Equal({"welcome"}, Names(Main.lsvPSPFiles))
+            Main.btnDone.PerformClick()
+            Assert.False(Main.pnlWelcome.Visible)
+
+            Main = ShowMain("")
+            Main.btnLater.PerformClick()
+            Assert.False(Main.pnlWelcome.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddVideoListsEachVideoWithItsThumbnailAndReportsOneFFmpegCannotRead()
+        Dim Folder As String = NewFolder("add")
+        Place("clip.avi", Path.Combine(Folder, "addme.avi"))
+        Place("broken.avi", Path.Combine(Folder, "notavideo.avi"))
+        Dim Main As Form1 = ShowMain("")
+        Main.dlgAddVideo.InitialDirectory = Folder
+        Main.dlgAddVideo.FileName = """notavideo.avi"" ""addme.avi"""
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, If(Window.Text.StartsWith("Please Select"), "Open", Nothing)))
+            Main.MenuAddFileToList.PerformClick()
+            Assert.Contains(Answers.Seen, Function(Seen) Seen.Contains("The selected item cannot be added"))
+        End Using
+        Dim Row As ListViewItem = Main.lsvLocalFiles.Items.Cast(Of ListViewItem)().Single()
+        Assert.Equal({"", "addme", ".avi", "307 KB", Path.Combine(Folder, "addme.avi")}, Row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(Part) Part.Text))
+        Assert.True(Main.FileThumbnails.Images.ContainsKey("addme"))
+    End Sub
+
+    <Fact>
+    Public Sub ConvertWritesTheVideoAndItsThumbnailAndCloseCopiesBothToThePsp()
+        Dim Psp As String = NewFolder("VIDEO")
+        Dim Input As String = Place("clip.avi", Path.Combine(NewFolder("in"), "converted.avi"))
+        Dim Main As Form1 = ShowMain(Psp)
+        Main.lsvLocalFiles.Items.Add("").SubItems.AddRange({"converted", ".avi", "307 KB", Input})
+        Pick(Main.lsvLocalFiles, "converted")
+        Main.rdbRes320.Checked = True
+        Main.rdbLow.Checked = True
+        Main.rdbFPS15.Checked = True
+        Main.rdb43.Checked = True
+        Main.rdb22Khz.Checked = True
+        Main.cbxBitRate.Text = "64"
+        Main.cbxCopyToPSPOnDone.Checked = True
+        Main.btnConvert.PerformClick()
+        Assert.True(Dialogs.WaitFor(Function() Main.txtConsole.Text.Contains("Complete!") AndAlso Main.txtConsole.Text.Contains("ffmpeg closed")))
+        Assert.Equal(Main.pgbActive.Maximum, Main.pgbActive.Value)
+        Assert.True(File.Exists(Path.Combine(EncodedVideos, "converted.mp4")))
+        Assert.True(File.Exists(Path.Combine(EncodedVideos, "converted.THM")))
+
+        Main.btnCancelConvert.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Psp, "converted.mp4")))
+        Assert.True(File.Exists(Path.Combine(Psp, "converted.THM")))
+        Assert.Equal({"converted"}, Names(Main.lsvPSPFiles))
+    End Sub
+
+    <Fact>
+    Public Sub PspListShowsEveryVideoUnderVideoWithThumbnailSizeAndSpaceAndRefreshKeepsOneRowEach()
+        Dim Psp As String = NewFolder("VIDEO")
+        Place("psp.mp4", Path.Combine(Psp, "top.mp4"))
+        Place("psp.mp4", Path.Combine(Psp, "Sub", "nested.mp4"))
+        Dim Main As Form1 = ShowMain(Psp)
+        Main.cmsPSPRefresh.PerformClick()
+        Main.cmsPSPRefresh.PerformClick()
+        Assert.Equal({"nested", "top"}, Names(Main.lsvPSPFiles))
+        Dim Row As ListViewItem = Main.lsvPSPFiles.Items(0)
+        Assert.True(Main.FileThumbnails.Images.ContainsKey(Row.ImageKey))
+        Assert.Equal(".mp4", Row.SubItems(2).Text)
+        Assert.EndsWith("KB", Row.SubItems(3).Text)
+        Assert.StartsWith("PSP Drive Location: " & Psp & " (Space Remaining: ", Main.txtPSPInformationBar.Text)
+        Assert.True(Main.pgbPSPFreeVisualID.Value > 0)
+    End Sub
+
+    <Fact>
+    Public Sub PspDeleteAsksThenRemovesTheVideoAndItsThumbnail()
+        Dim Psp As String = NewFolder("VIDEO")
+        Place("psp.mp4", Path.Combine(Psp, "keep.mp4"))
+        Place("psp.mp4", Path.Combine(Psp, "gone.mp4"))
+        File.WriteAllText(Path.Combine(Psp, "gone.THM"), "thumbnail")
+        Dim Main As Form1 = ShowMain(Psp)
+        Pick(Main.lsvPSPFiles, "gone")
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "No"))
+            Main.cmsPSPDelete.PerformClick()
+        End Using
+        Assert.True(File.Exists(Path.Combine(Psp, "gone.mp4")))
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "Yes"))
+            Main.cmsPSPDelete.PerformClick()
+        End Using
+        Assert.False(File.Exists(Path.Combine(Psp, "gone.mp4")))
+        Assert.False(File.Exists(Path.Combine(Psp, "gone.THM")))
+        Assert.Equal({"keep"}, Names(Main.lsvPSPFiles))
+    End Sub
+
+    <Fact>
+    Public Sub PreviouslyConvertedFilesListRefreshAndDeleteWithTheThumbnail()
+        Core.CreateHomeDir()
+        Place("psp.mp4", Path.Combine(EncodedVideos, "earlier.mp4"))
+        File.WriteAllText(Path.Combine(EncodedVideos, "earlier.THM"), "thumbnail")
+        Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
+        Main.menuHomeState.SelectedIndex = 1
+        Main.cmsLocalrefresh.PerformClick()
+        Assert.Equal(1, Names(Main.lsvLocalFiles).Count(Function(Name) Name = "earlier"))
+        Assert.StartsWith("Local Location: ", Main.txtLocalInformationBar.Text)
+        Pick(Main.lsvLocalFiles, "earlier")
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "Yes"))
+            Main.cmsLocalDeleteFiles.PerformClick()
+        End Using
+        Assert.False(File.Exists(Path.Combine(EncodedVideos, "earlier.mp4")))
+        Assert.False(File.Exists(Path.Combine(EncodedVideos, "earlier.THM")))
+        Assert.DoesNotContain("earlier", Names(Main.lsvLocalFiles))
+        Main.menuHomeState.SelectedIndex = 0
+        Assert.Empty(Main.lsvLocalFiles.Items)
+    End Sub
+
+    <Fact>
+    Public Sub CopyButtonsTakeEachVideoWithItsThumbnailBothWays()
+        Core.CreateHomeDir()
+        Dim Psp As String = NewFolder("VIDEO")
+        Place("psp.mp4", Path.Combine(EncodedVideos, "topsp.mp4"))
+        File.WriteAllText(Path.Combine(EncodedVideos, "topsp.THM"), "to the psp")
+        Place("psp.mp4", Path.Combine(Psp, "topc.mp4"))
+        File.WriteAllText(Path.Combine(Psp, "topc.THM"), "to the pc")
+        Dim Main As Form1 = ShowMain(Psp)
+        Main.menuHomeState.SelectedIndex = 1
+        Using Answers As New Dialogs()
+            Pick(Main.lsvLocalFiles, "topsp")
+            Main.btnCopyToPSP.PerformClick()
+            Assert.Equal("to the psp", File.ReadAllText(Path.Combine(Psp, "topsp.THM")))
+            Assert.Contains("topsp", Names(Main.lsvPSPFiles))
+
+            Pick(Main.lsvPSPFiles, "topc")
+            Main.btnCopyToPC.PerformClick()
+            Assert.True(File.Exists(Path.Combine(EncodedVideos, "topc.mp4")))
+            Assert.Equal("to the pc", File.ReadAllText(Path.Combine(EncodedVideos, "topc.THM")))
+            Assert.Contains("topc", Names(Main.lsvLocalFiles))
+            Assert.Empty(Answers.Seen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyToPspStopsAtAVideoWithoutThumbnailAfterCopyingTheVideo()
+        Dim Psp As String = NewFolder("VIDEO")
+        Dim Video As String = Place("psp.mp4", Path.Combine(NewFolder("pc"), "nothumb.mp4"))
+        ShowMain(Psp)
+        Assert.ThrowsAny(Of IOException)(Sub() Core.CopyToPSP(Psp, New ArrayList From {Video}))
+        Assert.True(File.Exists(Path.Combine(Psp, "nothumb.mp4")))
+    End Sub
+
+    <Fact>
+    Public Sub ThumbnailsFallBackToAFrameFromTheVideoAndAVideoWithoutOneIsReported()
+        Dim Psp As String = NewFolder("VIDEO")
+        Place("psp.mp4", Path.Combine(Psp, "framed.mp4"))
+        Place("broken.avi", Path.Combine(Psp, "damaged.mp4"))
+        File.Delete(Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.Temp, "rPSPfThumbs", "framed.jpg"))
+        Dim Main As Form1
+        Using Answers As New Dialogs()
+            Main = ShowMain(Psp)
+            Assert.Single(Answers.Seen)
+        End Using
+        Assert.Contains("framed", Names(Main.lsvPSPFiles))
+        Assert.DoesNotContain("damaged", Names(Main.lsvPSPFiles))
+        Assert.True(File.Exists(Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.Temp, "rPSPfThumbs", "framed.jpg")))
+    End Sub
+
+    <Fact>
+    Public Sub PlayStartsFFplayAndTheMiniPlayerNamesTheFile()
+        Dim Psp As String = NewFolder("VIDEO")
+        Place("psp.mp4", Path.Combine(Psp, "playme.mp4"))
+        Dim Main As Form1 = ShowMain(Psp)
+        Pick(Main.lsvPSPFiles, "playme")
+        Dim Players As Func(Of Process()) = Function() Process.GetProcesses().Where(Function(Running) Running.ProcessName.EndsWith("ffplay")).ToArray()
+        Dim Before As Integer() = Players().Select(Function(Player) Player.Id).ToArray()
+        Main.cmsPSPPlay.PerformClick()
+        Try
+            Assert.True(MyProject.Forms.MiniPlayerControls.Visible, "mini player shown")
+            Assert.StartsWith("Now Playing: playme.mp4", MyProject.Forms.MiniPlayerControls.TextBox1.Text)
+            Assert.True(Dialogs.WaitFor(Function() Players().Any(Function(Player) Not Before.Contains(Player.Id)), 10), "ffplay started")
+        Finally
+            For Each Player As Process In Players().Where(Function(Started) Not Before.Contains(Started.Id))
+                Player.Kill()
+            Next
+        End Try
+        MyProject.Forms.MiniPlayerControls.controlClose.PerformClick()
+        Assert.False(MyProject.Forms.MiniPlayerControls.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesShowNameExtensionLocationSizeDatesAndThumbnail()
+        Dim Psp As String = NewFolder("VIDEO")
+        Dim Video As String = Place("psp.mp4", Path.Combine(Psp, "described.mp4"))
+        Dim Main As Form1 = ShowMain(Psp)
+        Pick(Main.lsvPSPFiles, "described")
+        Dim Shown As String() = Nothing
+        Using Answers As New Dialogs(Sub(Window)
+                                         With CType(Window, VideoProperties)
+                                             Shown = {.Text, .txtName.Text, .txtExt.Text, .txtLocation.Text, .txtSize.Text, .txtCreated.Text, CStr(.PictureBox1.Image IsNot Nothing)}
+                                         End With
+                                         Dialogs.Press(Window, "Close")
+                                     End Sub)
+            Main.cmsPSPProperties.PerformClick()
+        End Using
+        Dim Length As Long = New FileInfo(Video).Length
+        Assert.Equal({"described Properties", "described", ".mp4", Video}, Shown.Take(4))
+        Assert.EndsWith("( " & Length & " Bytes )", Shown(4))
+        Assert.Equal(New FileInfo(Video).CreationTime.ToString(), Shown(5))
+        Assert.Equal("True", Shown(6))
     End Sub
 
 End Class

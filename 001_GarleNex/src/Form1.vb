@@ -645,7 +645,7 @@ Public Class Form1
                     For i As Integer = 0 To lsvPSPFiles.SelectedItems.Count - 1
                         FileIO.FileSystem.DeleteFile(lsvPSPFiles.SelectedItems(i).SubItems(4).Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Try
-                            FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvPSPFiles.SelectedItems(i).SubItems(1).Text & ".THM", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                            FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.GetParentPath(lsvPSPFiles.SelectedItems(i).SubItems(4).Text) & "\" & lsvPSPFiles.SelectedItems(i).SubItems(1).Text & ".THM", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Catch ex As Exception
 
                         End Try
