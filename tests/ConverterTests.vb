@@ -11,6 +11,8 @@ Public Class ConverterTests
         MyProject.Forms.MiniPlayerControls = Nothing
         MyProject.Forms.Options = Nothing
         MyProject.Forms.VideoProperties = Nothing
+        MyProject.Forms.About = Nothing
+        MySettings.Default.Reload()
     End Sub
 
     <Fact>
@@ -263,6 +265,143 @@ Public Class ConverterTests
         Assert.EndsWith("( " & Length & " Bytes )", Shown(4))
         Assert.Equal(New FileInfo(Video).CreationTime.ToString(), Shown(5))
         Assert.Equal("True", Shown(6))
+    End Sub
+
+    <Fact>
+    Public Sub OptionsBrowseAndThemeReachEveryWindowOkSavesAndCloseDoesNot()
+        Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
+        MySettings.Default.UseCustomTheme = False
+        MySettings.Default.BuiltInTheme = "2"
+        MySettings.Default.Save()
+        Dim Chosen As String = NewFolder("Video")
+        Using Answers As New Dialogs(Sub(Window)
+                                         Dim Settings As Options = TryCast(Window, Options)
+                                         If Settings Is Nothing Then
+                                             Dialogs.Press(Window, "OK")
+                                         Else
+                                             Window.BeginInvoke(Sub()
+                                                                    Settings.dlgGetPSPVideoDir.SelectedPath = Chosen
+                                                                    Settings.btnBrowse.PerformClick()
+                                                                    Settings.rdbTheme4.Checked = True
+                                                                    Settings.btnOK.PerformClick()
+                                                                End Sub)
+                                         End If
+                                     End Sub)
+            Main.MenuOptions.PerformClick()
+            Assert.Equal(Color.LightSkyBlue, Main.txtConsole.ForeColor)
+            Assert.Equal(Color.LightSkyBlue, MyProject.Forms.MiniPlayerControls.TextBox1.ForeColor)
+            MySettings.Default.Reload()
+            Assert.Equal("4", MySettings.Default.BuiltInTheme)
+            Assert.Equal(Chosen, MySettings.Default.DefaultPSPVideoLocation)
+        End Using
+        Using Answers As New Dialogs(Sub(Window)
+                                         Dim Settings As Options = CType(Window, Options)
+                                         Window.BeginInvoke(Sub()
+                                                                Settings.rdbTheme6.Checked = True
+                                                                Settings.controlClose.PerformClick()
+                                                            End Sub)
+                                     End Sub)
+            Main.MenuOptions.PerformClick()
+            Assert.Equal(Color.Red, Main.txtConsole.ForeColor)
+            MySettings.Default.Reload()
+            Assert.Equal("4", MySettings.Default.BuiltInTheme)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomThemeTakesImagesAndTextColourAndTheNoneBoxesDropTheBars()
+        Dim Folder As String = NewFolder("theme")
+        Dim Background As String = Path.Combine(Folder, "background.png")
+        Dim Chosen As String = Path.Combine(Folder, "chosen.png")
+        Using Picture As New Bitmap(7, 5)
+            Picture.Save(Background, Imaging.ImageFormat.Png)
+        End Using
+        Using Picture As New Bitmap(9, 4)
+            Picture.Save(Chosen, Imaging.ImageFormat.Png)
+        End Using
+        Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
+        MySettings.Default.UseCustomTheme = False
+        MySettings.Default.CustomThemeBGLocation = Background
+        MySettings.Default.CustomThemeControlLocation = Background
+        MySettings.Default.CustomThemeToolbarLocation = Background
+        MySettings.Default.CustomThemeTextColour = Color.Orange
+        Dim Seen As New List(Of Object)
+        Using Answers As New Dialogs(Sub(Window)
+                                         Dim Settings As Options = TryCast(Window, Options)
+                                         If Settings Is Nothing Then
+                                             Dialogs.Press(Window, If(Window.Text = "Color", "OK", "Open"))
+                                             Return
+                                         End If
+                                         Window.BeginInvoke(Sub()
+                                                                Settings.cbxEnableCustomTheme.Checked = True
+                                                                Seen.Add(Main.BackgroundImage.Size)
+                                                                Seen.Add(Main.pnlControlBar.BackgroundImage IsNot Nothing)
+                                                                Settings.dlgCustomBG.InitialDirectory = Folder
+                                                                Settings.dlgCustomBG.FileName = "chosen.png"
+                                                                Settings.btnBrowseBG.PerformClick()
+                                                                Seen.Add(Main.BackgroundImage.Size)
+                                                                Settings.btnColorPicker.PerformClick()
+                                                                Settings.cbxNoControl.Checked = True
+                                                                Settings.cbxNoToolbar.Checked = True
+                                                                Settings.btnOK.PerformClick()
+                                                            End Sub)
+                                     End Sub)
+            Main.MenuOptions.PerformClick()
+        End Using
+        Assert.Equal(New Object() {New Size(7, 5), True, New Size(9, 4)}, Seen.ToArray())
+        Assert.Equal(Color.Orange, Main.rdb169.ForeColor)
+        Assert.Equal(Color.Orange, Main.btnConvert.ForeColor)
+        Assert.Null(Main.pnlControlBar.BackgroundImage)
+        Assert.Null(Main.MenuStrip1.BackgroundImage)
+        Assert.Null(MyProject.Forms.MiniPlayerControls.btnFF.BackgroundImage)
+        MySettings.Default.Reload()
+        Assert.True(MySettings.Default.UseCustomTheme)
+        Assert.Equal({"-1", "-1", Chosen}, {MySettings.Default.CustomThemeControlLocation, MySettings.Default.CustomThemeToolbarLocation, MySettings.Default.CustomThemeBGLocation})
+        MySettings.Default.UseCustomTheme = False
+        MySettings.Default.Save()
+    End Sub
+
+    <Fact>
+    Public Sub EachBuiltInThemeColoursTheConsoleAndAnUnknownOneKeepsIt()
+        Dim Main As Form1 = ShowMain("")
+        MySettings.Default.UseCustomTheme = False
+        Dim Colours As Color() = {Color.Gainsboro, Color.LightGray, Color.YellowGreen, Color.YellowGreen, Color.LightSkyBlue, Color.LightSkyBlue, Color.Red, Color.Red}
+        For Theme As Integer = 0 To 7
+            MySettings.Default.BuiltInTheme = CStr(Theme)
+            Core.LoadTheme()
+            Assert.Equal(Colours(Theme), Main.txtConsole.ForeColor)
+        Next
+        MySettings.Default.BuiltInTheme = "9"
+        Main.lblApplicationName.ForeColor = Color.Black
+        Core.LoadTheme()
+        Assert.Equal(Color.Red, Main.txtConsole.ForeColor)
+        Assert.Equal(Color.White, Main.lblApplicationName.ForeColor)
+    End Sub
+
+    <Fact>
+    Public Sub DraggingTheTitleBarMovesTheWindow()
+        Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
+        Dim Start As Point = Main.Location
+        Dim Raise = Sub(Name As String) GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.pnlControlBar, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Cursor.Position = New Point(300, 300)
+        Raise("OnMouseDown")
+        Cursor.Position = New Point(340, 320)
+        Raise("OnMouseMove")
+        Raise("OnMouseUp")
+        Assert.Equal(New Point(Start.X + 40, Start.Y + 20), Main.Location)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheProductVersionCopyrightAndCompany()
+        Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
+        Dim Shown As String = Nothing
+        Using Answers As New Dialogs(Sub(Window)
+                                         Shown = Dialogs.TextOf(Window)
+                                         CType(Window, About).controlClose.PerformClick()
+                                     End Sub)
+            Main.MenuAbout.PerformClick()
+        End Using
+        Assert.Contains("Welmeria PSP Video Converter | Version 1.1.0.0 | Copyright © Example Soft | Example Soft", Shown)
     End Sub
 
 End Class

@@ -1,0 +1,49 @@
+Imports System.IO
+
+''' <summary>
+''' The program in its own process, started as the README starts it and driven through X with
+''' xdotool, since Close and Quit end the process.
+''' </summary>
+Public Class ProgramTests
+
+    <Fact>
+    Public Sub StartShowsTheWelcomePanelAndQuitOrTheCloseBoxEndTheProgram()
+        ' Window-relative points of Quit and of the close box.
+        For Each Ending As String In {"29 48", "904 14"}
+            Dim Start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarleNex.exe") & """") With
+                {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True}
+            Start.EnvironmentVariables("HOME") = NewFolder("home")
+            Using Program As Process = Process.Start(Start)
+                Dim Errors = Program.StandardError.ReadToEndAsync()
+                Dim Output = Program.StandardOutput.ReadToEndAsync()
+                Try
+                    Dim Main As String = XDoTool("search --sync --name ""^Welmeria PSP Video Converter$""")
+                    ' "I'll do that later" takes clicks once the splash screen has gone.
+                    Dim Notice As String = Nothing
+                    For Attempt As Integer = 1 To 30
+                        XDoTool("mousemove --window " & Main & " 322 367 click 1")
+                        Threading.Thread.Sleep(500)
+                        Notice = XDoTool("search --name ""^hmmm OK$""")
+                        If Notice IsNot Nothing Then Exit For
+                    Next
+                    Assert.NotNull(Notice)
+                    XDoTool("mousemove --window " & Notice & " 201 69 click 1")
+                    Threading.Thread.Sleep(500)
+                    XDoTool("mousemove --window " & Main & " " & Ending & " click 1")
+                    Assert.True(Program.WaitForExit(15000), "the program ended")
+                Finally
+                    If Not Program.HasExited Then Program.Kill()
+                End Try
+                Assert.DoesNotContain("Exception", Errors.Result & Output.Result)
+            End Using
+        Next
+    End Sub
+
+    Private Function XDoTool(ByVal Arguments As String) As String
+        Using Tool As Process = Process.Start(New ProcessStartInfo("timeout", "30 xdotool " & Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Answer As String = Tool.StandardOutput.ReadToEnd()
+            Tool.WaitForExit()
+            Return Answer.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+        End Using
+    End Function
+End Class
