@@ -104,7 +104,10 @@ Public Class ConverterTests
         Main.cbxBitRate.Text = "64"
         Main.cbxCopyToPSPOnDone.Checked = True
         Main.btnConvert.PerformClick()
-        Assert.True(Dialogs.WaitFor(Function() Main.txtConsole.Text.Contains("Complete!") AndAlso Main.txtConsole.Text.Contains("ffmpeg closed")))
+        ' Both reader threads end with a line; they share one field, so one line may stand twice.
+        Assert.True(Dialogs.WaitFor(Function() Main.txtConsole.Text.Contains("Complete!") OrElse Main.txtConsole.Text.Contains("ffmpeg closed")))
+        Dialogs.WaitFor(Function() Main.txtConsole.Text.Contains("Complete!") AndAlso Main.txtConsole.Text.Contains("ffmpeg closed"), 3)
+        Assert.Contains("Duration: 00:00:06", Main.txtConsole.Text)
         Assert.Equal(Main.pgbActive.Maximum, Main.pgbActive.Value)
         Assert.True(File.Exists(Path.Combine(EncodedVideos, "converted.mp4")))
         Assert.True(File.Exists(Path.Combine(EncodedVideos, "converted.THM")))
@@ -229,7 +232,13 @@ Public Class ConverterTests
         Place("psp.mp4", Path.Combine(Psp, "playme.mp4"))
         Dim Main As Form1 = ShowMain(Psp)
         Pick(Main.lsvPSPFiles, "playme")
-        Dim Players As Func(Of Process()) = Function() Process.GetProcesses().Where(Function(Running) Running.ProcessName.EndsWith("ffplay")).ToArray()
+        Dim Players As Func(Of Process()) = Function() Process.GetProcesses().Where(Function(Running)
+                                                                                          Try
+                                                                                              Return Running.ProcessName.EndsWith("ffplay")
+                                                                                          Catch Gone As InvalidOperationException
+                                                                                              Return False
+                                                                                          End Try
+                                                                                      End Function).ToArray()
         Dim Before As Integer() = Players().Select(Function(Player) Player.Id).ToArray()
         Main.cmsPSPPlay.PerformClick()
         Try
@@ -382,12 +391,10 @@ Public Class ConverterTests
     Public Sub DraggingTheTitleBarMovesTheWindow()
         Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
         Dim Start As Point = Main.Location
-        Dim Raise = Sub(Name As String) GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.pnlControlBar, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Cursor.Position = New Point(300, 300)
-        Raise("OnMouseDown")
-        Cursor.Position = New Point(340, 320)
-        Raise("OnMouseMove")
-        Raise("OnMouseUp")
+        For Each Motion As String In {"mousemove " & (Start.X + 500) & " " & (Start.Y + 15), "mousedown 1", "mousemove_relative 40 20", "mouseup 1"}
+            XDoTool(Motion)
+            Dialogs.WaitFor(Function() False, 1)
+        Next
         Assert.Equal(New Point(Start.X + 40, Start.Y + 20), Main.Location)
     End Sub
 

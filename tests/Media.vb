@@ -61,6 +61,15 @@ Friend Module Media
         Row.Focused = True
     End Sub
 
+    ''' <summary>Runs xdotool on the test display and gives the first line it prints.</summary>
+    Public Function XDoTool(ByVal Arguments As String) As String
+        Using Tool As Process = Process.Start(New ProcessStartInfo("timeout", "30 xdotool " & Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim Answer As String = Tool.StandardOutput.ReadToEnd()
+            Tool.WaitForExit()
+            Return Answer.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+        End Using
+    End Function
+
     Private Sub FFmpeg(ByVal Arguments As String)
         Using Run As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-loglevel error -y " & Arguments) With {.UseShellExecute = False})
             Run.WaitForExit()

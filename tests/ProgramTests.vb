@@ -21,6 +21,7 @@ Public Class ProgramTests
                     ' "I'll do that later" takes clicks once the splash screen has gone.
                     Dim Notice As String = Nothing
                     For Attempt As Integer = 1 To 30
+                        XDoTool("windowraise " & Main)
                         XDoTool("mousemove --window " & Main & " 322 367 click 1")
                         Threading.Thread.Sleep(500)
                         Notice = XDoTool("search --name ""^hmmm OK$""")
@@ -29,6 +30,7 @@ Public Class ProgramTests
                     Assert.NotNull(Notice)
                     XDoTool("mousemove --window " & Notice & " 201 69 click 1")
                     Threading.Thread.Sleep(500)
+                    XDoTool("windowraise " & Main)
                     XDoTool("mousemove --window " & Main & " " & Ending & " click 1")
                     Assert.True(Program.WaitForExit(15000), "the program ended")
                 Finally
@@ -39,11 +41,4 @@ Public Class ProgramTests
         Next
     End Sub
 
-    Private Function XDoTool(ByVal Arguments As String) As String
-        Using Tool As Process = Process.Start(New ProcessStartInfo("timeout", "30 xdotool " & Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim Answer As String = Tool.StandardOutput.ReadToEnd()
-            Tool.WaitForExit()
-            Return Answer.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
-        End Using
-    End Function
 End Class
