@@ -5,13 +5,16 @@ Imports GarleNex.My
 Public Class ConverterTests
     Implements IDisposable
 
-    ''' <summary>Windows are closed on the thread that made them; Mono's finalizer cannot.</summary>
+    ''' <summary>
+    ''' Closes every window the test left open, whichever runner thread made it (Visual Basic
+    ''' keeps default instances per thread), before Mono's finalizer would touch them.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        MyProject.Forms.Form1 = Nothing
-        MyProject.Forms.MiniPlayerControls = Nothing
-        MyProject.Forms.Options = Nothing
-        MyProject.Forms.VideoProperties = Nothing
-        MyProject.Forms.About = Nothing
+        Control.CheckForIllegalCrossThreadCalls = False
+        For Each Window As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            Window.Dispose()
+        Next
+        Control.CheckForIllegalCrossThreadCalls = True
         MySettings.Default.Reload()
     End Sub
 

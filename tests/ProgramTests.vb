@@ -8,6 +8,8 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub StartShowsTheWelcomePanelAndQuitOrTheCloseBoxEndTheProgram()
+        ' Windows the in-process tests left on screen would cover the program's.
+        XDoTool("search --onlyvisible --pid " & Process.GetCurrentProcess().Id & " --name """" windowunmap %@")
         ' Window-relative points of Quit and of the close box.
         For Each Ending As String In {"29 48", "904 14"}
             Dim Start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GarleNex.exe") & """") With
@@ -16,21 +18,22 @@ Public Class ProgramTests
             Using Program As Process = Process.Start(Start)
                 Dim Errors = Program.StandardError.ReadToEndAsync()
                 Dim Output = Program.StandardOutput.ReadToEndAsync()
+                Dim Windows As String = "search --onlyvisible --pid " & Program.Id & " --name "
                 Try
-                    Dim Main As String = XDoTool("search --sync --name ""^Welmeria PSP Video Converter$""")
+                    Dim Main As String = XDoTool(Windows.Replace("search", "search --sync") & """^Welmeria PSP Video Converter$""")
                     ' "I'll do that later" takes clicks once the splash screen has gone.
                     Dim Notice As String = Nothing
                     For Attempt As Integer = 1 To 30
-                        XDoTool("windowraise " & Main)
+                        XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
                         XDoTool("mousemove --window " & Main & " 322 367 click 1")
                         Threading.Thread.Sleep(500)
-                        Notice = XDoTool("search --name ""^hmmm OK$""")
+                        Notice = XDoTool(Windows & """^hmmm OK$""")
                         If Notice IsNot Nothing Then Exit For
                     Next
                     Assert.NotNull(Notice)
                     XDoTool("mousemove --window " & Notice & " 201 69 click 1")
                     Threading.Thread.Sleep(500)
-                    XDoTool("windowraise " & Main)
+                    XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
                     XDoTool("mousemove --window " & Main & " " & Ending & " click 1")
                     Assert.True(Program.WaitForExit(15000), "the program ended")
                 Finally
@@ -40,5 +43,4 @@ Public Class ProgramTests
             End Using
         Next
     End Sub
-
 End Class
