@@ -17,13 +17,19 @@ Friend NotInheritable Class Dialogs
     End Sub
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        Answered.RemoveWhere(Function(Window) Not Window.Visible)
         For Each Window As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If Window.Modal AndAlso Window.Visible AndAlso Answered.Add(Window) Then
+                ' A window shown again, such as a shared one, is answered again.
+                RemoveHandler Window.VisibleChanged, AddressOf Hidden
+                AddHandler Window.VisibleChanged, AddressOf Hidden
                 Seen.Add(Window.Text & ": " & TextOf(Window))
                 Handler(Window)
             End If
         Next
+    End Sub
+
+    Private Sub Hidden(ByVal sender As Object, ByVal e As EventArgs)
+        If Not CType(sender, Form).Visible Then Answered.Remove(CType(sender, Form))
     End Sub
 
     ''' <summary>The texts of a window's controls, and the message of a message box.</summary>

@@ -172,8 +172,10 @@ Public Class XceptionHandler
         ' before the cast to TraceEventType. The log text is "title - description", for example
         ' "File Missing - The specified file could not be found".
         My.Application.Log.WriteException(ExceptionInformation, CType(CInt(CStr(ErrorOutput(2))), TraceEventType), CStr(ErrorOutput(0)) & " - " & CStr(ErrorOutput(1)))
-        ' Mono does not flush the log file when the program ends, so the entry is written out now.
-        My.Application.Log.DefaultFileLogWriter.Flush()
+        ' Mono neither flushes the log file when the program ends nor lets a second log writer (one
+        ' per thread) open it, so the entry is written out and the file let go; the next entry
+        ' opens it again.
+        My.Application.Log.DefaultFileLogWriter.Close()
         Return Nothing
     End Function
 
