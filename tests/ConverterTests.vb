@@ -5,6 +5,11 @@ Imports GarleNex.My
 Public Class ConverterTests
     Implements IDisposable
 
+    Shared Sub New()
+        ' Started before this class makes its first window (see LibraryThread).
+        Dim Started As LibraryThread = LibraryThread.Instance
+    End Sub
+
     ''' <summary>
     ''' Closes every window the test left open, whichever runner thread made it (Visual Basic
     ''' keeps default instances per thread), before Mono's finalizer would touch them.
@@ -285,39 +290,30 @@ Public Class ConverterTests
         MySettings.Default.UseCustomTheme = False
         MySettings.Default.BuiltInTheme = "2"
         MySettings.Default.Save()
+        Using Answers As New Dialogs(Sub(Window) CType(Window, Options).controlClose.PerformClick())
+            Main.MenuOptions.PerformClick()
+            Assert.Equal({"Options"}, Answers.Seen.Select(Function(Seen) Seen.Split(":"c)(0)))
+        End Using
         Dim Chosen As String = NewFolder("Video")
-        Using Answers As New Dialogs(Sub(Window)
-                                         Dim Settings As Options = TryCast(Window, Options)
-                                         If Settings Is Nothing Then
-                                             Dialogs.Press(Window, "OK")
-                                         Else
-                                             Window.BeginInvoke(Sub()
-                                                                    Settings.dlgGetPSPVideoDir.SelectedPath = Chosen
-                                                                    Settings.btnBrowse.PerformClick()
-                                                                    Settings.rdbTheme4.Checked = True
-                                                                    Settings.btnOK.PerformClick()
-                                                                End Sub)
-                                         End If
-                                     End Sub)
-            Main.MenuOptions.PerformClick()
-            Assert.Equal(Color.LightSkyBlue, Main.txtConsole.ForeColor)
-            Assert.Equal(Color.LightSkyBlue, MyProject.Forms.MiniPlayerControls.TextBox1.ForeColor)
-            MySettings.Default.Reload()
-            Assert.Equal("4", MySettings.Default.BuiltInTheme)
-            Assert.Equal(Chosen, MySettings.Default.DefaultPSPVideoLocation)
+        Dim Settings As Options = ShowOptions()
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "OK"))
+            Settings.dlgGetPSPVideoDir.SelectedPath = Chosen
+            Settings.btnBrowse.PerformClick()
         End Using
-        Using Answers As New Dialogs(Sub(Window)
-                                         Dim Settings As Options = CType(Window, Options)
-                                         Window.BeginInvoke(Sub()
-                                                                Settings.rdbTheme6.Checked = True
-                                                                Settings.controlClose.PerformClick()
-                                                            End Sub)
-                                     End Sub)
-            Main.MenuOptions.PerformClick()
-            Assert.Equal(Color.Red, Main.txtConsole.ForeColor)
-            MySettings.Default.Reload()
-            Assert.Equal("4", MySettings.Default.BuiltInTheme)
-        End Using
+        Settings.rdbTheme4.Checked = True
+        Assert.Equal(Color.LightSkyBlue, Main.txtConsole.ForeColor)
+        Assert.Equal(Color.LightSkyBlue, MyProject.Forms.MiniPlayerControls.TextBox1.ForeColor)
+        Settings.btnOK.PerformClick()
+        MySettings.Default.Reload()
+        Assert.Equal("4", MySettings.Default.BuiltInTheme)
+        Assert.Equal(Chosen, MySettings.Default.DefaultPSPVideoLocation)
+
+        Settings = ShowOptions()
+        Settings.rdbTheme6.Checked = True
+        Assert.Equal(Color.Red, Main.txtConsole.ForeColor)
+        Settings.controlClose.PerformClick()
+        MySettings.Default.Reload()
+        Assert.Equal("4", MySettings.Default.BuiltInTheme)
     End Sub
 
     <Fact>
@@ -337,30 +333,20 @@ Public Class ConverterTests
         MySettings.Default.CustomThemeControlLocation = Background
         MySettings.Default.CustomThemeToolbarLocation = Background
         MySettings.Default.CustomThemeTextColour = Color.Orange
-        Dim Seen As New List(Of Object)
-        Using Answers As New Dialogs(Sub(Window)
-                                         Dim Settings As Options = TryCast(Window, Options)
-                                         If Settings Is Nothing Then
-                                             Dialogs.Press(Window, If(Window.Text = "Color", "OK", "Open"))
-                                             Return
-                                         End If
-                                         Window.BeginInvoke(Sub()
-                                                                Settings.cbxEnableCustomTheme.Checked = True
-                                                                Seen.Add(Main.BackgroundImage.Size)
-                                                                Seen.Add(Main.pnlControlBar.BackgroundImage IsNot Nothing)
-                                                                Settings.dlgCustomBG.InitialDirectory = Folder
-                                                                Settings.dlgCustomBG.FileName = "chosen.png"
-                                                                Settings.btnBrowseBG.PerformClick()
-                                                                Seen.Add(Main.BackgroundImage.Size)
-                                                                Settings.btnColorPicker.PerformClick()
-                                                                Settings.cbxNoControl.Checked = True
-                                                                Settings.cbxNoToolbar.Checked = True
-                                                                Settings.btnOK.PerformClick()
-                                                            End Sub)
-                                     End Sub)
-            Main.MenuOptions.PerformClick()
+        Dim Settings As Options = ShowOptions()
+        Settings.cbxEnableCustomTheme.Checked = True
+        Assert.Equal(New Size(7, 5), Main.BackgroundImage.Size)
+        Assert.NotNull(Main.pnlControlBar.BackgroundImage)
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, If(Window.Text = "Color", "OK", "Open")))
+            Settings.dlgCustomBG.InitialDirectory = Folder
+            Settings.dlgCustomBG.FileName = "chosen.png"
+            Settings.btnBrowseBG.PerformClick()
+            Assert.Equal(New Size(9, 4), Main.BackgroundImage.Size)
+            Settings.btnColorPicker.PerformClick()
         End Using
-        Assert.Equal(New Object() {New Size(7, 5), True, New Size(9, 4)}, Seen.ToArray())
+        Settings.cbxNoControl.Checked = True
+        Settings.cbxNoToolbar.Checked = True
+        Settings.btnOK.PerformClick()
         Assert.Equal(Color.Orange, Main.rdb169.ForeColor)
         Assert.Equal(Color.Orange, Main.btnConvert.ForeColor)
         Assert.Null(Main.pnlControlBar.BackgroundImage)
@@ -372,6 +358,14 @@ Public Class ConverterTests
         MySettings.Default.UseCustomTheme = False
         MySettings.Default.Save()
     End Sub
+
+    ''' <summary>The Options window, shown without waiting so the test can work it.</summary>
+    Private Shared Function ShowOptions() As Options
+        MyProject.Forms.Options = Nothing
+        MyProject.Forms.Options.Show()
+        Application.DoEvents()
+        Return MyProject.Forms.Options
+    End Function
 
     <Fact>
     Public Sub EachBuiltInThemeColoursTheConsoleAndAnUnknownOneKeepsIt()

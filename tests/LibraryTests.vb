@@ -4,12 +4,12 @@ Imports Microsoft.Win32
 Imports PelneMex.Welmeria
 
 Public Class LibraryTests
-    Implements IClassFixture(Of LibraryThread)
+    Implements IDisposable
 
-    Private ReadOnly Library As LibraryThread
+    Private ReadOnly Library As LibraryThread = LibraryThread.Instance
 
-    Public Sub New(ByVal Library As LibraryThread)
-        Me.Library = Library
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Library.CloseWindows()
     End Sub
 
     Private Shared Function LogText() As String
@@ -237,7 +237,8 @@ Public Class LibraryTests
                     Press = "Update"
                     Seen.Clear()
                     Assert.Equal("OK", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Accepted", Offer)))
-                    Assert.True(Dialogs.WaitFor(Function() Not Application.OpenForms.OfType(Of UpdateDownloadProgress)().Any(Function(Window) Window.Visible), 30), "the download ended")
+                    Assert.True(Dialogs.WaitFor(Function() Not Application.OpenForms.OfType(Of UpdateDownloadProgress)().Any(Function(Window) Window.Visible), 30),
+                                "the download ended: " & String.Join(" // ", Seen) & " :: " & String.Join(" // ", Application.OpenForms.OfType(Of UpdateDownloadProgress)().Select(Function(Window) Dialogs.TextOf(Window))))
                     Assert.Contains(Seen, Function(Text) Text.Contains("Accepted will have to be closed to install the update"))
                     Assert.Equal("installer", File.ReadAllText(Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Accepted", "UpdateBin", "Setup.exe")))
 

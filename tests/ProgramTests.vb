@@ -21,21 +21,20 @@ Public Class ProgramTests
                 Dim Windows As String = "search --onlyvisible --pid " & Program.Id & " --name "
                 Try
                     Dim Main As String = XDoTool(Windows.Replace("search", "search --sync") & """^Welmeria PSP Video Converter$""")
-                    ' "I'll do that later" takes clicks once the splash screen has gone.
+                    ' Each click is repeated until it shows: the window takes clicks once the splash
+                    ' screen has gone.
                     Dim Notice As String = Nothing
-                    For Attempt As Integer = 1 To 30
-                        XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
-                        XDoTool("mousemove --window " & Main & " 322 367 click 1")
-                        Threading.Thread.Sleep(500)
-                        Notice = XDoTool(Windows & """^hmmm OK$""")
-                        If Notice IsNot Nothing Then Exit For
-                    Next
-                    Assert.NotNull(Notice)
-                    XDoTool("mousemove --window " & Notice & " 201 69 click 1")
-                    Threading.Thread.Sleep(500)
-                    XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
-                    XDoTool("mousemove --window " & Main & " " & Ending & " click 1")
-                    Assert.True(Program.WaitForExit(15000), "the program ended")
+                    Assert.True(Repeat(Sub() XDoTool("mousemove --window " & Main & " 322 367 click 1"),
+                                       Function()
+                                           Notice = XDoTool(Windows & """^hmmm OK$""")
+                                           Return Notice IsNot Nothing
+                                       End Function), "the welcome panel's notice")
+                    Assert.True(Repeat(Sub() XDoTool("mousemove --window " & Notice & " 201 69 click 1"),
+                                       Function() XDoTool(Windows & """^hmmm OK$""") Is Nothing), "the notice closed")
+                    Assert.True(Repeat(Sub()
+                                           XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
+                                           XDoTool("mousemove --window " & Main & " " & Ending & " click 1")
+                                       End Sub, Function() Program.WaitForExit(1000)), "the program ended")
                 Finally
                     If Not Program.HasExited Then Program.Kill()
                 End Try
@@ -43,4 +42,13 @@ Public Class ProgramTests
             End Using
         Next
     End Sub
+
+    Private Shared Function Repeat(ByVal Act As Action, ByVal Done As Func(Of Boolean)) As Boolean
+        For Attempt As Integer = 1 To 30
+            Act()
+            Threading.Thread.Sleep(500)
+            If Done() Then Return True
+        Next
+        Return False
+    End Function
 End Class
