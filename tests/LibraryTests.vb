@@ -227,6 +227,9 @@ Public Class LibraryTests
 
                     Assert.Equal("Up to Date", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Current", "10><10><x><0><False")))
                     Assert.Contains("Current: Current is up to date.", Seen.Last())
+                    Dim Before As Integer = Seen.Count
+                    Assert.Equal("Up to Date", UpdateCore.Func_CheckForUpdates(True, Publish(Web, "Quiet", "10><10><x><0><False")))
+                    Assert.Equal(Before, Seen.Count)
 
                     Dim Offer As String = "11><11><" & Web.Url & "Setup.exe><9><True"
                     Press = "Not Now"

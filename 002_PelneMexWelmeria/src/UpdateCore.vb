@@ -21,7 +21,8 @@ Public Class UpdateCore
         UpdateFileURL = URLRoot & UpdateFileName
         Try
             My.Computer.FileSystem.CreateDirectory(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin")
-            My.Computer.Network.DownloadFile(UpdateFileURL, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & UpdateFileName, URLUserName, URLPassword, SuppressDialogs, TimeOutValue, True)
+            ' No progress window: a caller that suppresses dialogs wants none, and Mono's fails.
+            My.Computer.Network.DownloadFile(UpdateFileURL, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & UpdateFileName, URLUserName, URLPassword, False, TimeOutValue, True)
         Catch ex As Exception
             XceptionHandler.Show(XceptionHandler.XceptionCodes.xxFileDownloadFailure, ApplicationName, False, SuppressDialogs, ex)
             If SuppressDialogs = False Then
