@@ -24,7 +24,10 @@ Public Class ProgramTests
                     ' Each click is repeated until it shows: the window takes clicks once the splash
                     ' screen has gone.
                     Dim Notice As String = Nothing
-                    Assert.True(Repeat(Sub() XDoTool("mousemove --window " & Main & " 322 367 click 1"),
+                    Assert.True(Repeat(Sub()
+                                           XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
+                                           XDoTool("mousemove --window " & Main & " 322 367 click 1")
+                                       End Sub,
                                        Function()
                                            Notice = XDoTool(Windows & """^hmmm OK$""")
                                            Return Notice IsNot Nothing
