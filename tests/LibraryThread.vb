@@ -15,11 +15,20 @@ Public NotInheritable Class LibraryThread
 
     Private ReadOnly Queue As New BlockingCollection(Of Action)
 
+    ''' <summary>What stopped the thread from making its context (no display, say).</summary>
+    Private StartFailure As Exception
+
     Private Sub New()
         Dim Ready As New ManualResetEvent(False)
         Dim Worker As New Thread(Sub()
-                                     SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-                                     Ready.Set()
+                                     Try
+                                         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                     Catch Thrown As Exception
+                                         StartFailure = Thrown
+                                         Return
+                                     Finally
+                                         Ready.Set()
+                                     End Try
                                      For Each Work As Action In Queue.GetConsumingEnumerable()
                                          Work()
                                      Next
@@ -31,6 +40,7 @@ Public NotInheritable Class LibraryThread
 
     ''' <summary>Runs Work on the library thread and passes on what it throws.</summary>
     Public Sub Run(ByVal Work As Action)
+        If StartFailure IsNot Nothing Then Throw New InvalidOperationException("The library thread did not start.", StartFailure)
         Dim Failure As ExceptionDispatchInfo = Nothing
         Using Done As New ManualResetEvent(False)
             Queue.Add(Sub()
