@@ -32,7 +32,8 @@ Public Class ProgramTests
                                            Notice = XDoTool(Windows & """^hmmm OK$""")
                                            Return Notice IsNot Nothing
                                        End Function), "the welcome panel's notice")
-                    Assert.True(Repeat(Sub() XDoTool("mousemove --window " & Notice & " 201 69 click 1"),
+                    ' A raise of the main window in the last round can have covered the notice.
+                    Assert.True(Repeat(Sub() XDoTool("windowraise " & Notice & " mousemove --window " & Notice & " 201 69 click 1"),
                                        Function() XDoTool(Windows & """^hmmm OK$""") Is Nothing), "the notice closed")
                     Assert.True(Repeat(Sub()
                                            XDoTool(Windows & """^Welmeria PSP Video Converter$"" windowraise %@")
