@@ -317,11 +317,15 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub CustomThemeTakesItsImagesAndTextColourAndTheNoneBoxesDropTheBars()
+    Public Sub CustomThemeTakesImagesAndTextColourAndTheNoneBoxesDropTheBars()
         Dim Folder As String = NewFolder("theme")
         Dim Background As String = Path.Combine(Folder, "background.png")
+        Dim Chosen As String = Path.Combine(Folder, "chosen.png")
         Using Picture As New Bitmap(7, 5)
             Picture.Save(Background, Imaging.ImageFormat.Png)
+        End Using
+        Using Picture As New Bitmap(9, 4)
+            Picture.Save(Chosen, Imaging.ImageFormat.Png)
         End Using
         Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
         MySettings.Default.UseCustomTheme = False
@@ -333,6 +337,13 @@ Public Class ConverterTests
         Settings.cbxEnableCustomTheme.Checked = True
         Assert.Equal(New Size(7, 5), Main.BackgroundImage.Size)
         Assert.NotNull(Main.pnlControlBar.BackgroundImage)
+        Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, If(Window.Text = "Color", "OK", "Open")))
+            Settings.dlgCustomBG.InitialDirectory = Folder
+            Settings.dlgCustomBG.FileName = "chosen.png"
+            Settings.btnBrowseBG.PerformClick()
+            Assert.Equal(New Size(9, 4), Main.BackgroundImage.Size)
+            Settings.btnColorPicker.PerformClick()
+        End Using
         Settings.cbxNoControl.Checked = True
         Settings.cbxNoToolbar.Checked = True
         Settings.btnOK.PerformClick()
@@ -343,7 +354,7 @@ Public Class ConverterTests
         Assert.Null(MyProject.Forms.MiniPlayerControls.btnFF.BackgroundImage)
         MySettings.Default.Reload()
         Assert.True(MySettings.Default.UseCustomTheme)
-        Assert.Equal({"-1", "-1", Background}, {MySettings.Default.CustomThemeControlLocation, MySettings.Default.CustomThemeToolbarLocation, MySettings.Default.CustomThemeBGLocation})
+        Assert.Equal({"-1", "-1", Chosen}, {MySettings.Default.CustomThemeControlLocation, MySettings.Default.CustomThemeToolbarLocation, MySettings.Default.CustomThemeBGLocation})
         MySettings.Default.UseCustomTheme = False
         MySettings.Default.Save()
     End Sub

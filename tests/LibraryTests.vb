@@ -237,11 +237,14 @@ Public Class LibraryTests
                     Assert.Contains("Declined - Version 11 Update", Seen.Last())
                     Assert.Contains("Version 11 brings faster conversion.", Seen.Last())
 
-                    ' The installer already downloaded, at the size the update file gives.
                     Press = "Update"
-                    Dim Downloaded As String = Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Accepted", "UpdateBin")
-                    Directory.CreateDirectory(Downloaded)
-                    File.WriteAllText(Path.Combine(Downloaded, "Setup.exe"), "installer")
+                    Seen.Clear()
+                    Assert.Equal("OK", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Accepted", Offer)))
+                    Assert.True(Dialogs.WaitFor(Function() Not Application.OpenForms.OfType(Of UpdateDownloadProgress)().Any(Function(Window) Window.Visible), 30), "the download ended")
+                    Assert.Contains(Seen, Function(Text) Text.Contains("Accepted will have to be closed to install the update"))
+                    Assert.Equal("installer", File.ReadAllText(Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Accepted", "UpdateBin", "Setup.exe")))
+
+                    ' The installer already downloaded, at the size the update file gives.
                     Seen.Clear()
                     Assert.Equal("OK", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Accepted", Offer)))
                     Assert.Contains(Seen, Function(Text) Text.StartsWith("Accepted Question: ") AndAlso Text.Contains("Update already exists"))
