@@ -57,6 +57,11 @@ Public Class ConverterTests
         Dim Psp As String = NewFolder("VIDEO")
         Place("psp.mp4", Path.Combine(Psp, "welcome.mp4"))
         Dim Other As String = NewFolder("Movies")
+        ' A first start: no settings saved yet.
+        For Each Saved As String In Directory.GetFiles(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "user.config", SearchOption.AllDirectories)
+            File.Delete(Saved)
+        Next
+        MySettings.Default.Reload()
         Dim Main As Form1 = ShowMain("")
         Assert.True(Main.pnlWelcome.Visible)
         Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "OK"))
@@ -70,6 +75,8 @@ Public Class ConverterTests
             Main.btnBrowse.PerformClick()
             MySettings.Default.Reload()
             Assert.Equal(Psp, MySettings.Default.DefaultPSPVideoLocation)
+            ' The settings the save did not touch keep their values.
+            Assert.Equal({"2", "White", "True"}, {MySettings.Default.BuiltInTheme, MySettings.Default.CustomThemeTextColour.Name, CStr(MySettings.Default.StartUpdateCheck)})
             Assert.Equal({"welcome"}, Names(Main.lsvPSPFiles))
             Main.btnDone.PerformClick()
             Assert.False(Main.pnlWelcome.Visible)
@@ -98,9 +105,9 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub ConvertWritesTheVideoAndItsThumbnailAndCloseCopiesBothToThePsp()
+    Public Sub ConvertFillsTheBarAsTheVideoGrowsWritesItAndItsThumbnailAndCloseCopiesBothToThePsp()
         Dim Psp As String = NewFolder("VIDEO")
-        Dim Input As String = Place("clip.avi", Path.Combine(NewFolder("in"), "converted.avi"))
+        Dim Input As String = Place("long.avi", Path.Combine(NewFolder("in"), "converted.avi"))
         Dim Main As Form1 = ShowMain(Psp)
         Main.lsvLocalFiles.Items.Add("").SubItems.AddRange({"converted", ".avi", "307 KB", Input})
         Pick(Main.lsvLocalFiles, "converted")
@@ -113,9 +120,14 @@ Public Class ConverterTests
         Main.cbxCopyToPSPOnDone.Checked = True
         Main.btnConvert.PerformClick()
         ' Both reader threads end with a line; they share one field, so one line may stand twice.
-        Assert.True(Dialogs.WaitFor(Function() Main.txtConsole.Text.Contains("Complete!") OrElse Main.txtConsole.Text.Contains("ffmpeg closed")))
+        Dim Partly As Boolean
+        Assert.True(Dialogs.WaitFor(Function()
+                                        Partly = Partly OrElse (Main.pgbActive.Value > 0 AndAlso Main.pgbActive.Value < Main.pgbActive.Maximum)
+                                        Return Main.txtConsole.Text.Contains("Complete!") OrElse Main.txtConsole.Text.Contains("ffmpeg closed")
+                                    End Function))
+        Assert.True(Partly, "the bar was partly filled while converting")
         Dialogs.WaitFor(Function() Main.txtConsole.Text.Contains("Complete!") AndAlso Main.txtConsole.Text.Contains("ffmpeg closed"), 3)
-        Assert.Contains("Duration: 00:00:06", Main.txtConsole.Text)
+        Assert.Contains("Duration: 00:02:00", Main.txtConsole.Text)
         Assert.Equal(Main.pgbActive.Maximum, Main.pgbActive.Value)
         Assert.True(File.Exists(Path.Combine(EncodedVideos, "converted.mp4")))
         Assert.True(File.Exists(Path.Combine(EncodedVideos, "converted.THM")))
@@ -172,7 +184,7 @@ Public Class ConverterTests
         Main.menuHomeState.SelectedIndex = 1
         Main.cmsLocalrefresh.PerformClick()
         Assert.Equal(1, Names(Main.lsvLocalFiles).Count(Function(Name) Name = "earlier"))
-        Assert.StartsWith("Local Location: ", Main.txtLocalInformationBar.Text)
+        Assert.StartsWith("Local Location: " & Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments & "\Welmeria Home\Welmeria PSP Video Converter\Encoded Videos\ (Space Remaining: ", Main.txtLocalInformationBar.Text)
         Pick(Main.lsvLocalFiles, "earlier")
         Using Answers As New Dialogs(Sub(Window) Dialogs.Press(Window, "Yes"))
             Main.cmsLocalDeleteFiles.PerformClick()
@@ -396,16 +408,20 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub AboutShowsTheProductVersionCopyrightAndCompany()
+    Public Sub AboutShowsTheProductVersionCopyrightCompanyDescriptionAndPicture()
         Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
         Dim Shown As String = Nothing
+        Dim Picture As Image = Nothing
         Using Answers As New Dialogs(Sub(Window)
                                          Shown = Dialogs.TextOf(Window)
+                                         Picture = CType(Window, About).PictureBox1.Image
                                          CType(Window, About).controlClose.PerformClick()
                                      End Sub)
             Main.MenuAbout.PerformClick()
         End Using
         Assert.Contains("Welmeria PSP Video Converter | Version 1.1.0.0 | Copyright © Example Soft | Example Soft", Shown)
+        Assert.Contains("converts your videos with ffmpeg into the format a PSP plays", Shown)
+        Assert.NotNull(Picture)
     End Sub
 
 End Class

@@ -239,10 +239,15 @@ Public Class LibraryTests
 
                     Press = "Update"
                     Seen.Clear()
+                    Dim Missing As Integer = Regex.Matches(LogText(), "File Missing").Count
                     Assert.Equal("OK", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Accepted", Offer)))
                     Assert.True(Dialogs.WaitFor(Function() Not Application.OpenForms.OfType(Of UpdateDownloadProgress)().Any(Function(Window) Window.Visible), 30), "the download ended")
                     Assert.Contains(Seen, Function(Text) Text.Contains("Accepted will have to be closed to install the update"))
-                    Assert.Equal("installer", File.ReadAllText(Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Accepted", "UpdateBin", "Setup.exe")))
+                    Dim UpdateBin As String = Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Accepted", "UpdateBin")
+                    Assert.Equal("installer", File.ReadAllText(Path.Combine(UpdateBin, "Setup.exe")))
+                    ' The completed download cleans up the update file.
+                    Assert.False(File.Exists(Path.Combine(UpdateBin, "Update_10.Update")))
+                    Assert.Equal(Missing, Regex.Matches(LogText(), "File Missing").Count)
 
                     ' The installer already downloaded, at the size the update file gives.
                     Seen.Clear()
@@ -251,14 +256,57 @@ Public Class LibraryTests
                     Assert.Contains(Seen, Function(Text) Text.Contains("Accepted will have to be closed to install the update"))
 
                     Seen.Clear()
-                    Dim Missing As String = Publish(Web, "Missing", "10><10><x><0><False")
-                    Registry.SetValue(Missing, "ApplicationURL", Web.Url & "nothing/")
-                    Assert.Equal("Fail", UpdateCore.Func_CheckForUpdates(False, Missing))
+                    Dim Unserved As String = Publish(Web, "Missing", "10><10><x><0><False")
+                    Registry.SetValue(Unserved, "ApplicationURL", Web.Url & "nothing/")
+                    Assert.Equal("Fail", UpdateCore.Func_CheckForUpdates(False, Unserved))
                     Assert.Contains(Seen, Function(Text) Text.StartsWith("Missing Error: Update Error | The update file could not be downloaded"))
                     Assert.Contains(Seen, Function(Text) Text.StartsWith("Update: "))
                 End Using
             End Using
                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The download window in the library's example, as its own process, with an installer that never
+    ''' finishes: after the window's 60 seconds the website window shows, and its OK ends the example.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadThatTimesOutLeavesOneWebsiteWindowWhoseOkEndsTheHost()
+        ' Answers any request with the first of 100 kilobytes, then waits until the client gives up.
+        Dim Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Url As String = "http://127.0.0.1:" & CType(Listener.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        Dim Server As New Threading.Thread(Sub()
+                                               Try
+                                                   Using Client As Net.Sockets.TcpClient = Listener.AcceptTcpClient(), Stream As Net.Sockets.NetworkStream = Client.GetStream()
+                                                       Stream.Read(New Byte(4095) {}, 0, 4096)
+                                                       Dim Answer As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: 102400" & vbCrLf & vbCrLf & New String("x"c, 1024))
+                                                       Stream.Write(Answer, 0, Answer.Length)
+                                                       Stream.Read(New Byte(0) {}, 0, 1)
+                                                   End Using
+                                               Catch Closed As IOException
+                                               End Try
+                                               Listener.Stop()
+                                           End Sub) With {.IsBackground = True}
+        Server.Start()
+        Dim UpdateBin As String = Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Slow", "UpdateBin")
+        Directory.CreateDirectory(UpdateBin)
+        Dim Start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WelmeriaExample.exe") & """ showprogress Slow 1.0 1.1 " & Url & "Setup.exe """ &
+                                          Path.Combine(UpdateBin, "Setup.exe") & """ none none False False 10 " & Url & "site") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using Example As Process = Process.Start(Start)
+            Dim Output = Example.StandardOutput.ReadToEndAsync()
+            Dim Windows As String = "search --onlyvisible --pid " & Example.Id & " --name "
+            Try
+                Assert.True(Dialogs.WaitFor(Function() XDoTool(Windows & """^" & Url & "site$""") IsNot Nothing, 120), "the website window")
+                Assert.Null(XDoTool(Windows & """^(Update .*Downloaded|Welmeria Update Utility)$"""))
+                Assert.NotNull(XDoTool(Windows & """^Update$"""))
+                XDoTool("mousemove --window " & XDoTool(Windows & """^OK$""") & " 10 10 click 1")
+                Assert.True(Example.WaitForExit(20000), "the example ended")
+            Finally
+                If Not Example.HasExited Then Example.Kill()
+            End Try
+            Assert.Equal("(Nothing)", Output.Result.Trim())
+        End Using
     End Sub
 
     ''' <summary>

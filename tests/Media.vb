@@ -14,11 +14,15 @@ Friend Module Media
         Return Folder
     End Function
 
-    ''' <summary>clip.avi (6 seconds with sound), psp.mp4 (the same for the PSP) and broken.avi, which is no video.</summary>
+    ''' <summary>
+    ''' clip.avi (6 seconds with sound), long.avi (the same, two minutes long), psp.mp4 (clip.avi for the
+    ''' PSP) and broken.avi, which is no video.
+    ''' </summary>
     Public Function Source(ByVal Name As String) As String
         If Made Is Nothing Then
             Dim Folder As String = NewFolder("media")
             FFmpeg("-f lavfi -i testsrc=duration=6:size=320x240:rate=25 -f lavfi -i sine=duration=6 -shortest """ & Folder & "/clip.avi""")
+            FFmpeg("-f lavfi -i testsrc=duration=120:size=320x240:rate=25 -f lavfi -i sine=duration=120 -shortest """ & Folder & "/long.avi""")
             FFmpeg("-i """ & Folder & "/clip.avi"" -f psp """ & Folder & "/psp.mp4""")
             File.WriteAllText(Path.Combine(Folder, "broken.avi"), "not a video")
             Made = Folder

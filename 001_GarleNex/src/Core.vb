@@ -369,7 +369,7 @@ Module Core
                 Form1.pgbLocalFreeVisualID.Maximum = CInt(totalBytes / 1000)
                 Form1.pgbLocalFreeVisualID.Value = CInt(freeSpaceBytes / 1000)
 
-                Form1.txtLocalInformationBar.Text = String.Format("Local Location: " & My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\Encoded Videos\ (Space Remaining: {0} of {1})", freeSpaceParsed, parsedTotal)
+                Form1.txtLocalInformationBar.Text = String.Format("Local Location: " & My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\Welmeria PSP Video Converter\Encoded Videos\ (Space Remaining: {0} of {1})", freeSpaceParsed, parsedTotal)
 
                 FileName = Nothing
                 Exit Function

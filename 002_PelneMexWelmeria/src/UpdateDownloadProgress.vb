@@ -43,7 +43,7 @@ Public Class UpdateDownloadProgress
         If DP.ProgressBar1.Maximum = DP.ProgressBar1.Value Then
             VDialog.Show(DP.appname + " will have to be closed to install the update", DP.appname, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Try
-                My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Welmeria Home\" + DP.appname + "\UpdateBin\Update_" & DP.curVerInt & ".dat", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+                My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Welmeria Home\" + DP.appname + "\UpdateBin\Update_" & DP.curVerInt & ".Update", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
             Catch ex As FileNotFoundException
                 XceptionHandler.Show(XceptionHandler.XceptionCodes.xxFileNotFound, DP.appname, True, True, ex)
             Catch ex As Exception
