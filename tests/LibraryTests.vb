@@ -300,8 +300,11 @@ Public Class LibraryTests
                 Assert.True(Dialogs.WaitFor(Function() XDoTool(Windows & """^" & Url & "site$""") IsNot Nothing, 120), "the website window")
                 Assert.Null(XDoTool(Windows & """^(Update .*Downloaded|Welmeria Update Utility)$"""))
                 Assert.NotNull(XDoTool(Windows & """^Update$"""))
-                XDoTool("mousemove --window " & XDoTool(Windows & """^OK$""") & " 10 10 click 1")
-                Assert.True(Example.WaitForExit(20000), "the example ended")
+                ' Clicked until the example ends: the window is made again when it becomes a dialog.
+                Assert.True(Dialogs.WaitFor(Function()
+                                                XDoTool("mousemove --window " & XDoTool(Windows & """^OK$""") & " 10 10 click 1")
+                                                Return Example.WaitForExit(1000)
+                                            End Function, 20), "the example ended")
             Finally
                 If Not Example.HasExited Then Example.Kill()
             End Try
