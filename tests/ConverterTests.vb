@@ -38,7 +38,7 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub BuildFileFormatAsksForEachMissingSettingAndKeepsItsDefault()
+    Public Sub BuildFileFormatAsksForEachMissingSettingAndConvertThenStartsNothing()
         Dim Main As Form1 = ShowMain("")
         For Each Choice As RadioButton In {Main.rdbRes320, Main.rdbRes480, Main.rdbLow, Main.rdbMedium, Main.rdbHigh, Main.rdbVeryHigh,
                                            Main.rdbFPS15, Main.rdb30FPS, Main.rdb43, Main.rdb169, Main.rdb22Khz, Main.rdb44khz}
@@ -46,10 +46,26 @@ Public Class ConverterTests
         Next
         Main.cbxBitRate.Text = "loud"
         Using Answers As New Dialogs()
-            Assert.Equal(" -y -i ""a"" -s 0x0 -b 0k -r 0 -aspect  -ar 0 -ab 0k -ac 2 -f psp ""b""", Core.BuildFileFormat("a", "b"))
+            Assert.Null(Core.BuildFileFormat("a", "b"))
             Assert.Equal({"Select video resolution", "Select video quality", "Select video framerate", "Select video aspect ratio",
                           "Select audio rate", "Select a valid audio bitrate"}, Answers.Seen.Select(Function(Seen) Seen.Split(":"c)(0)))
         End Using
+        Main.rdbRes320.Checked = True
+        Main.rdbLow.Checked = True
+        Main.rdbFPS15.Checked = True
+        Main.rdb43.Checked = True
+        Main.rdb22Khz.Checked = True
+        Dim Input As String = Place("clip.avi", Path.Combine(NewFolder("in"), "unsettled.avi"))
+        Main.lsvLocalFiles.Items.Add("").SubItems.AddRange({"unsettled", ".avi", "307 KB", Input})
+        Pick(Main.lsvLocalFiles, "unsettled")
+        Dim Title As String = Main.lblApplicationName.Text
+        Using Answers As New Dialogs()
+            Main.btnConvert.PerformClick()
+            Assert.Equal({"Select a valid audio bitrate"}, Answers.Seen.Select(Function(Seen) Seen.Split(":"c)(0)))
+        End Using
+        Assert.False(Main.pnlConverting.Visible)
+        Assert.Equal(Title, Main.lblApplicationName.Text)
+        Assert.False(File.Exists(Path.Combine(EncodedVideos, "unsettled.mp4")))
     End Sub
 
     <Fact>
@@ -119,7 +135,7 @@ Public Class ConverterTests
         Main.cbxBitRate.Text = "64"
         Main.cbxCopyToPSPOnDone.Checked = True
         Main.btnConvert.PerformClick()
-        ' Both reader threads end with a line; they share one field, so one line may stand twice.
+        ' Each reader thread ends with a line of its own.
         Dim Partly As Boolean
         Assert.True(Dialogs.WaitFor(Function()
                                         Partly = Partly OrElse (Main.pgbActive.Value > 0 AndAlso Main.pgbActive.Value < Main.pgbActive.Maximum)
@@ -204,6 +220,8 @@ Public Class ConverterTests
         File.WriteAllText(Path.Combine(EncodedVideos, "topsp.THM"), "to the psp")
         Place("psp.mp4", Path.Combine(Psp, "topc.mp4"))
         File.WriteAllText(Path.Combine(Psp, "topc.THM"), "to the pc")
+        Place("psp.mp4", Path.Combine(Psp, "Sub", "nested.mp4"))
+        File.WriteAllText(Path.Combine(Psp, "Sub", "nested.THM"), "from a subfolder")
         Dim Main As Form1 = ShowMain(Psp)
         Main.menuHomeState.SelectedIndex = 1
         Using Answers As New Dialogs()
@@ -213,21 +231,29 @@ Public Class ConverterTests
             Assert.Contains("topsp", Names(Main.lsvPSPFiles))
 
             Pick(Main.lsvPSPFiles, "topc")
+            Main.lsvPSPFiles.Items.Cast(Of ListViewItem)().First(Function(Row) Row.SubItems(1).Text = "nested").Selected = True
             Main.btnCopyToPC.PerformClick()
             Assert.True(File.Exists(Path.Combine(EncodedVideos, "topc.mp4")))
             Assert.Equal("to the pc", File.ReadAllText(Path.Combine(EncodedVideos, "topc.THM")))
+            Assert.Equal("from a subfolder", File.ReadAllText(Path.Combine(EncodedVideos, "nested.THM")))
             Assert.Contains("topc", Names(Main.lsvLocalFiles))
+            Assert.Contains("nested", Names(Main.lsvLocalFiles))
             Assert.Empty(Answers.Seen)
         End Using
     End Sub
 
     <Fact>
-    Public Sub CopyToPspStopsAtAVideoWithoutThumbnailAfterCopyingTheVideo()
+    Public Sub CopyToPspTakesAVideoWithoutThumbnailAndGoesOnWithTheNext()
         Dim Psp As String = NewFolder("VIDEO")
-        Dim Video As String = Place("psp.mp4", Path.Combine(NewFolder("pc"), "nothumb.mp4"))
-        ShowMain(Psp)
-        Assert.ThrowsAny(Of IOException)(Sub() Core.CopyToPSP(Psp, New ArrayList From {Video}))
+        Dim Folder As String = NewFolder("pc")
+        Dim Bare As String = Place("psp.mp4", Path.Combine(Folder, "nothumb.mp4"))
+        Dim Framed As String = Place("psp.mp4", Path.Combine(Folder, "withthumb.mp4"))
+        File.WriteAllText(Path.Combine(Folder, "withthumb.THM"), "thumbnail")
+        Dim Main As Form1 = ShowMain(Psp)
+        Core.CopyToPSP(Psp, New ArrayList From {Bare, Framed})
         Assert.True(File.Exists(Path.Combine(Psp, "nothumb.mp4")))
+        Assert.Equal("thumbnail", File.ReadAllText(Path.Combine(Psp, "withthumb.THM")))
+        Assert.Equal({"nothumb", "withthumb"}, Names(Main.lsvPSPFiles))
     End Sub
 
     <Fact>
@@ -357,6 +383,11 @@ Public Class ConverterTests
             Settings.btnColorPicker.PerformClick()
         End Using
         Settings.cbxNoControl.Checked = True
+        Assert.Null(Main.pnlControlBar.BackgroundImage)
+        Settings.cbxNoControl.Checked = False
+        Assert.Equal(Background, MySettings.Default.CustomThemeControlLocation)
+        Assert.NotNull(Main.pnlControlBar.BackgroundImage)
+        Settings.cbxNoControl.Checked = True
         Settings.cbxNoToolbar.Checked = True
         Settings.btnOK.PerformClick()
         Assert.Equal(Color.Orange, Main.rdb169.ForeColor)
@@ -369,6 +400,52 @@ Public Class ConverterTests
         Assert.Equal({"-1", "-1", Chosen}, {MySettings.Default.CustomThemeControlLocation, MySettings.Default.CustomThemeToolbarLocation, MySettings.Default.CustomThemeBGLocation})
         MySettings.Default.UseCustomTheme = False
         MySettings.Default.Save()
+    End Sub
+
+    <Fact>
+    Public Sub CustomThemeWhoseImagesAreGoneStillOpensOptionsAndAboutWithTheDefaultBackground()
+        Dim Folder As String = NewFolder("theme")
+        Dim Gone As String = Path.Combine(Folder, "moved.png")
+        Dim Background As String = Path.Combine(Folder, "background.png")
+        Using Picture As New Bitmap(7, 5)
+            Picture.Save(Background, Imaging.ImageFormat.Png)
+        End Using
+        MySettings.Default.UseCustomTheme = True
+        MySettings.Default.CustomThemeBGLocation = Gone
+        MySettings.Default.CustomThemeControlLocation = Gone
+        MySettings.Default.CustomThemeToolbarLocation = "-1"
+        Dim AboutBackground As Image = Nothing
+        Try
+            Using Answers As New Dialogs(Sub(Window)
+                                             If TypeOf Window Is About Then
+                                                 AboutBackground = Window.BackgroundImage
+                                                 CType(Window, About).controlClose.PerformClick()
+                                             Else
+                                                 Dialogs.Press(Window, Nothing)
+                                             End If
+                                         End Sub)
+                Dim Main As Form1 = ShowMain(NewFolder("VIDEO"))
+                Assert.Contains("Error loading custom theme", Answers.Seen.First())
+                Dim Settings As Options = ShowOptions()
+                Assert.True(Settings.Visible)
+                Settings.controlClose.PerformClick()
+                Main.MenuAbout.PerformClick()
+                Assert.Contains(Answers.Seen, Function(Seen) Seen.StartsWith("About "))
+                Assert.NotNull(AboutBackground)
+
+                ' Only the control bar image gone: the custom theme loads without it.
+                MySettings.Default.CustomThemeBGLocation = Background
+                Settings = ShowOptions()
+                Assert.Equal(New Size(7, 5), Settings.BackgroundImage.Size)
+                Assert.Null(Settings.pnlControlBar.BackgroundImage)
+                Assert.False(Settings.rdbTheme0.Enabled)
+                Settings.controlClose.PerformClick()
+            End Using
+        Finally
+            ' The Options window saved the custom theme as it loaded.
+            MySettings.Default.UseCustomTheme = False
+            MySettings.Default.Save()
+        End Try
     End Sub
 
     ''' <summary>The Options window, shown without waiting so the test can work it.</summary>

@@ -32,13 +32,17 @@ Public Class LibraryTests
                 XceptionHandler.Show(XceptionHandler.XceptionCodes.xxFileNotFound, "Sample", False, False, New Exception("disk gone"))
                 XceptionHandler.Show(XceptionHandler.XceptionCodes.xxPathTooLong, "Sample", True, False, New Exception("hidden detail"))
                 XceptionHandler.Show(XceptionHandler.XceptionCodes.xxRegistryWriteError, "Sample", False, True, New Exception("quiet"))
+                ' A caller with nothing more to say passes no exception.
+                XceptionHandler.Show(XceptionHandler.XceptionCodes.xxFieldsNotComplete, "Sample", True, False, Nothing)
                 Assert.Equal({"Sample Error: File Missing | The specified file could not be found" & vbNewLine & vbNewLine & "disk gone | OK",
-                              "Sample Error: Filepath too long | The selected file / folder path is to long. Try renaming or moving the file to the root of the drive | OK"},
+                              "Sample Error: Filepath too long | The selected file / folder path is to long. Try renaming or moving the file to the root of the drive | OK",
+                              "Sample Error: All required information has not been entered | Please go back and check that all fields that are highlighted are completed to begin the backup | OK"},
                              Answers.Seen)
             End Using
             Dim Log As String = LogText()
             Assert.Matches("Warning\t\d+\tdisk gone File Missing - The specified file could not be found", Log)
             Assert.Matches("Error\t\d+\tquiet Failed to write settings to registry - This may be caused by insufficient privilages", Log)
+            Assert.Matches("Warning\t\d+\t.* All required information has not been entered - Please go back", Log)
                     End Sub)
     End Sub
 
@@ -135,6 +139,22 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub SevenZipRunsThatFailReportTheFailure()
+        Library.Run(Sub()
+            Dim Source As String = NewFolder("items")
+            File.WriteAllText(Path.Combine(Source, "a.txt"), "first")
+            Dim Store As String = NewFolder("store")
+            File.WriteAllText(Path.Combine(Store, "damaged.7z"), "not an archive")
+            Using Answers As New Dialogs()
+                Assert.Equal("Fail", SevenZipInterface.Func_CreateArchive(New ArrayList From {Path.Combine(Source, "a.txt"), Path.Combine(Source, "gone.txt")}, "part.7z", Store, "7z", Nothing, 5))
+                Assert.Equal("Fail", SevenZipInterface.Func_ExtractArchive(Store & "\damaged.7z", NewFolder("out")))
+                Assert.Equal("Fail", SevenZipInterface.Func_UpdateArchive(New ArrayList From {Path.Combine(Source, "a.txt")}, "damaged", Store, 3))
+                Assert.Equal({"Backup Failure", "IO Error", "Backup Failure"}, Answers.Seen.Select(Function(Seen) Seen.Split("|"c)(0).Split(":"c)(1).Trim()))
+            End Using
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GeneratedKeysValidateForTheirIdOnlyAndEncryptionGivesThemBack()
         Library.Run(Sub()
             Dim Key As String = Nothing
@@ -217,9 +237,10 @@ Public Class LibraryTests
                 File.WriteAllText(Path.Combine(Web.Folder, "Setup.exe"), "installer")
                 Dim Seen As New List(Of String)
                 Dim Press As String = Nothing
+                Dim Local As String = "Use local file"
                 Using Answers As New Dialogs(Sub(Window)
                                                  Seen.Add(Window.Text & ": " & Dialogs.TextOf(Window))
-                                                 Dialogs.Press(Window, If(Window.Text = "Update Available", Press, If(Window.Text.EndsWith(" Question"), "Use local file", Nothing)))
+                                                 Dialogs.Press(Window, If(Window.Text = "Update Available", Press, If(Window.Text.EndsWith(" Question"), Local, Nothing)))
                                              End Sub)
                     Assert.Equal("Updater is Redirecting to Site", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Redirected", "True><10><x><0><False")))
                     Assert.Contains(Seen, Function(Text) Text.StartsWith("Update: ") AndAlso Text.Contains(Web.Url & "site"))
@@ -255,6 +276,12 @@ Public Class LibraryTests
                     Assert.Contains(Seen, Function(Text) Text.StartsWith("Accepted Question: ") AndAlso Text.Contains("Update already exists"))
                     Assert.Contains(Seen, Function(Text) Text.Contains("Accepted will have to be closed to install the update"))
 
+                    ' Downloaded again: a second download in the same session.
+                    Seen.Clear()
+                    Local = "Download file again"
+                    Assert.Equal("OK", UpdateCore.Func_CheckForUpdates(False, Publish(Web, "Accepted", Offer)))
+                    Assert.True(Dialogs.WaitFor(Function() Seen.Any(Function(Text) Text.Contains("Accepted will have to be closed to install the update")), 30), "the second download ended")
+
                     Seen.Clear()
                     Dim Unserved As String = Publish(Web, "Missing", "10><10><x><0><False")
                     Registry.SetValue(Unserved, "ApplicationURL", Web.Url & "nothing/")
@@ -272,23 +299,11 @@ Public Class LibraryTests
     ''' </summary>
     <Fact>
     Public Sub DownloadThatTimesOutLeavesOneWebsiteWindowWhoseOkEndsTheHost()
-        ' Answers any request with the first of 100 kilobytes, then waits until the client gives up.
-        Dim Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Listener.Start()
-        Dim Url As String = "http://127.0.0.1:" & CType(Listener.LocalEndpoint, Net.IPEndPoint).Port & "/"
-        Dim Server As New Threading.Thread(Sub()
-                                               Try
-                                                   Using Client As Net.Sockets.TcpClient = Listener.AcceptTcpClient(), Stream As Net.Sockets.NetworkStream = Client.GetStream()
-                                                       Stream.Read(New Byte(4095) {}, 0, 4096)
-                                                       Dim Answer As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: 102400" & vbCrLf & vbCrLf & New String("x"c, 1024))
-                                                       Stream.Write(Answer, 0, Answer.Length)
-                                                       Stream.Read(New Byte(0) {}, 0, 1)
-                                                   End Using
-                                               Catch Closed As IOException
-                                               End Try
-                                               Listener.Stop()
-                                           End Sub) With {.IsBackground = True}
-        Server.Start()
+        ' A kilobyte, then the server waits until the client gives up.
+        Dim Url As String = ServeWithoutLength(Sub(Stream)
+                                                   Stream.Write(New Byte(1023) {}, 0, 1024)
+                                                   Stream.Read(New Byte(0) {}, 0, 1)
+                                               End Sub)
         Dim UpdateBin As String = Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Slow", "UpdateBin")
         Directory.CreateDirectory(UpdateBin)
         Dim Start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WelmeriaExample.exe") & """ showprogress Slow 1.0 1.1 " & Url & "Setup.exe """ &
@@ -311,6 +326,55 @@ Public Class LibraryTests
             Assert.Equal("(Nothing)", Output.Result.Trim())
         End Using
     End Sub
+
+    ''' <summary>
+    ''' An installer from a server that sends no length and a kilobyte a second: the download outlasts
+    ''' the window's 60 seconds while it still arrives, and completes.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadWithoutALengthThatKeepsArrivingPastTheTimeoutCompletes()
+        Dim Url As String = ServeWithoutLength(Sub(Stream)
+                                                   For Second As Integer = 1 To 65
+                                                       Stream.Write(New Byte(1023) {}, 0, 1024)
+                                                       Threading.Thread.Sleep(1000)
+                                                   Next
+                                               End Sub)
+        Library.Run(Sub()
+            Dim UpdateBin As String = Path.Combine(Microsoft.VisualBasic.FileIO.SpecialDirectories.MyDocuments, "Welmeria Home", "Trickle", "UpdateBin")
+            Directory.CreateDirectory(UpdateBin)
+            Using Answers As New Dialogs()
+                UpdateDownloadProgress.ShowProgress("Trickle", "1.0", "1.1", Url & "Setup.exe", Path.Combine(UpdateBin, "Setup.exe"), Nothing, "no-such-welmeria-process", True, False, 10, Url & "site")
+                Assert.True(Dialogs.WaitFor(Function() Application.OpenForms.OfType(Of UpdateDownloadProgress)().Any(Function(Window) Window.Visible AndAlso Dialogs.TextOf(Window).Contains("Downloaded ")), 20), "the window shows the progress")
+                Assert.True(Dialogs.WaitFor(Function() Answers.Seen.Any(), 120), "the download ended")
+                Assert.StartsWith("Trickle: Trickle will have to be closed to install the update", Answers.Seen.First())
+                Assert.True(Dialogs.WaitFor(Function() Not Application.OpenForms.OfType(Of UpdateDownloadProgress)().Any(Function(Window) Window.Visible), 30), "the window closed")
+            End Using
+            Assert.Equal(65 * 1024, New FileInfo(Path.Combine(UpdateBin, "Setup.exe")).Length)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the first request to the address it gives with a header that names no length, then
+    ''' with what Body writes, on a thread of its own.
+    ''' </summary>
+    Private Shared Function ServeWithoutLength(ByVal Body As Action(Of Net.Sockets.NetworkStream)) As String
+        Dim Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Server As New Threading.Thread(Sub()
+                                               Try
+                                                   Using Client As Net.Sockets.TcpClient = Listener.AcceptTcpClient(), Stream As Net.Sockets.NetworkStream = Client.GetStream()
+                                                       Stream.Read(New Byte(4095) {}, 0, 4096)
+                                                       Dim Header As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
+                                                       Stream.Write(Header, 0, Header.Length)
+                                                       Body(Stream)
+                                                   End Using
+                                               Catch Closed As IOException
+                                               End Try
+                                               Listener.Stop()
+                                           End Sub) With {.IsBackground = True}
+        Server.Start()
+        Return "http://127.0.0.1:" & CType(Listener.LocalEndpoint, Net.IPEndPoint).Port & "/"
+    End Function
 
     ''' <summary>
     ''' Writes the values an installer would for Application, and serves its update file: a 7-Zip

@@ -136,14 +136,22 @@ Public NotInheritable Class About
     End Function
 
     Public Function CustomThemeOptionsLoader() As String
-        ' Image.FromFile throws if the path is missing or not an image; nothing here catches it,
-        ' so the exception leaves the Load handler.
-        Me.BackgroundImage = Drawing.Image.FromFile(My.Settings.CustomThemeBGLocation)
+        ' An image that Image.FromFile cannot open gives the default background, or no title bar
+        ' image, as in Core.LoadCustomAppTheme.
+        Try
+            Me.BackgroundImage = Drawing.Image.FromFile(My.Settings.CustomThemeBGLocation)
+        Catch ex As Exception
+            Me.BackgroundImage = My.Resources.BG2Idea
+        End Try
         ' The value "-1" means the custom theme has no title bar image.
         If My.Settings.CustomThemeControlLocation = "-1" Then
             pnlControlBar.BackgroundImage = Nothing
         Else
-            pnlControlBar.BackgroundImage = Drawing.Image.FromFile(My.Settings.CustomThemeControlLocation)
+            Try
+                pnlControlBar.BackgroundImage = Drawing.Image.FromFile(My.Settings.CustomThemeControlLocation)
+            Catch ex As Exception
+                pnlControlBar.BackgroundImage = Nothing
+            End Try
         End If
         ' Custom themes always use the grey logo and a dark grey description; only the text colour
         ' comes from settings.

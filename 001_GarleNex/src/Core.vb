@@ -20,8 +20,8 @@ Module Core
     ''' <returns>A string containing the params to pass to ffmpeg</returns>
     Public Function BuildFileFormat(ByVal InputFile As String,ByVal OutputFile As String) As String
         ' Each setting is read from a radio group. If none is checked, a message is shown and
-        ' execution carries on: the value keeps its default (0, or Nothing for VideoAspect) and is
-        ' still written into the result. With 320x240, Medium, 30 fps, 4:3, 44.1 kHz and 128 in
+        ' the next group is read; once all are read, a missing setting makes the result Nothing,
+        ' so no video is encoded without it. With 320x240, Medium, 30 fps, 4:3, 44.1 kHz and 128 in
         ' cbxBitRate, the result is ' -y -i "in.avi" -s 320x240 -b 350k -r 30 -aspect 4:3 -ar
         ' 44100 -ab 128k -ac 2 -f psp "out.mp4"', including the leading space.
         Dim FrameRate As Integer
@@ -30,6 +30,7 @@ Module Core
         Dim VideoAspect As String
         Dim VideoRes As New Point
         Dim VideoBitrate As Integer
+        Dim SettingMissing As Boolean = False
 
         ' The -y switch makes ffmpeg overwrite an existing output file without asking, and -ac 2
         ' always requests two audio channels. The quotes around both paths keep paths with spaces
@@ -44,6 +45,7 @@ Module Core
                 VideoRes.Y = 192
             Else
                 MsgBox("Please select the video resolution", MsgBoxStyle.Exclamation, "Select video resolution")
+                SettingMissing = True
             End If
 
             'Calculate the video bitrate
@@ -59,6 +61,7 @@ Module Core
                 VideoBitrate = 1250
             Else
                 MsgBox("Please select the video quality", MsgBoxStyle.Exclamation, "Select video quality")
+                SettingMissing = True
             End If
 
             'Get the framerate of the video
@@ -68,6 +71,7 @@ Module Core
                 FrameRate = 30
             Else
                 MsgBox("Please select the video framerate", MsgBoxStyle.Exclamation, "Select video framerate")
+                SettingMissing = True
             End If
 
             'Get the aspect ratio of the video
@@ -77,6 +81,7 @@ Module Core
                 VideoAspect = "16:9"
             Else
                 MsgBox("Please select the video aspect ratio", MsgBoxStyle.Exclamation, "Select video aspect ratio")
+                SettingMissing = True
             End If
 
             'Get the audio rate
@@ -86,16 +91,20 @@ Module Core
                 AudioRate = 44100
             Else
                 MsgBox("Please select an audio rate", MsgBoxStyle.Exclamation, "Select audio rate")
+                SettingMissing = True
             End If
 
-            ' CInt rounds numeric text, so "96.6" becomes 97. Empty or non-numeric text throws,
-            ' which leaves AudioBitrate at 0 after the message.
+            ' CInt rounds numeric text, so "96.6" becomes 97. Empty or non-numeric text throws into
+            ' the message.
             Try
                 'Get the audio bit rate Normally one of the following:(64, 96, 128)
                 AudioBitrate = CInt(.cbxBitRate.Text)
             Catch ex As Exception
                 MsgBox("Please select a valid audio bitrate", MsgBoxStyle.Exclamation, "Select a valid audio bitrate")
+                SettingMissing = True
             End Try
+
+            If SettingMissing = True Then Exit Function
 
             'Put all the variables together and return the params as one string
             BuildFileFormat = " -y -i """ & InputFile & """ -s " & VideoRes.X & "x" & VideoRes.Y & " -b " & _
@@ -113,7 +122,7 @@ Module Core
     ''' PSPVideoRoot without keeping subfolders. AllDialogs shows progress and overwrite prompts.
     ''' With ThrowException, cancelling a dialog throws OperationCanceledException, which ends the
     ''' loop and skips the refresh, and files copied so far stay in place. A video with no .THM
-    ''' beside it also throws, after the video itself was copied. The refresh afterwards reads
+    ''' beside it is copied without one. The refresh afterwards reads
     ''' My.Settings.DefaultPSPVideoLocation, not PSPVideoRoot.
     ''' </summary>
     Public Function CopyToPSP(ByVal PSPVideoRoot As String,ByVal FileList As ArrayList) As String
@@ -125,10 +134,13 @@ Module Core
                 FileIO.UICancelOption.ThrowException)
 
             ' Copy thumbnails to the PSP
-            FileIO.FileSystem.CopyFile(My.Computer.FileSystem.GetParentPath(FileList.Item(I)) & "\" & _
-                System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", PSPVideoRoot & "\" & _
-                System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", FileIO.UIOption.AllDialogs, _
-                FileIO.UICancelOption.ThrowException)
+            Try
+                FileIO.FileSystem.CopyFile(My.Computer.FileSystem.GetParentPath(FileList.Item(I)) & "\" & _
+                    System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", PSPVideoRoot & "\" & _
+                    System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", FileIO.UIOption.AllDialogs, _
+                    FileIO.UICancelOption.ThrowException)
+            Catch ex As FileNotFoundException
+            End Try
         Next
 
         'Add the new files to the list
@@ -136,9 +148,9 @@ Module Core
     End Function
 
     ''' <summary>
-    ''' Uses the same copy order as CopyToPSP, but each .THM is taken directly from PSPLocation by
-    ''' file name. A video picked from a subfolder therefore needs its thumbnail at the top of
-    ''' PSPLocation. Nothing is refreshed afterwards.
+    ''' Uses the same copy order as CopyToPSP, and each .THM is likewise taken from the video's own
+    ''' folder, so a video in a subfolder of PSPLocation brings its thumbnail too. Nothing is
+    ''' refreshed afterwards.
     ''' </summary>
     Public Function CopyTOPC(ByVal PCLocation As String,ByVal PSPLocation As String,ByVal FileList As ArrayList) As String
         Dim I As Integer = 0
@@ -149,10 +161,13 @@ Module Core
                 FileIO.UICancelOption.ThrowException)
 
             ' Copy thumbnails to the PC
-            FileIO.FileSystem.CopyFile(PSPLocation & "\" & _
-                System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", PCLocation & "\" & _
-                System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", FileIO.UIOption.AllDialogs, _
-                FileIO.UICancelOption.ThrowException)
+            Try
+                FileIO.FileSystem.CopyFile(My.Computer.FileSystem.GetParentPath(FileList.Item(I)) & "\" & _
+                    System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", PCLocation & "\" & _
+                    System.IO.Path.GetFileNameWithoutExtension(FileList.Item(I)) & ".THM", FileIO.UIOption.AllDialogs, _
+                    FileIO.UICancelOption.ThrowException)
+            Catch ex As FileNotFoundException
+            End Try
         Next
     End Function
 
@@ -266,8 +281,9 @@ Module Core
                 .txtPSPInformationBar.Text = String.Format("PSP Drive Location: " & My.Settings.DefaultPSPVideoLocation & " (Space Remaining: {0} of {1})", freeSpaceParsed, parsedTotal)
 
                 'Draw the progress bar
-                .pgbPSPFreeVisualID.Maximum = CInt(totalBytes / 1000)
-                .pgbPSPFreeVisualID.Value = CInt(freeSpaceBytes / 1000)
+                ' In millions of bytes, so a drive of any size fits the bar's Integer range.
+                .pgbPSPFreeVisualID.Maximum = CInt(totalBytes / 1000000)
+                .pgbPSPFreeVisualID.Value = CInt(freeSpaceBytes / 1000000)
 
                 FileName = Nothing
                 Exit Function
@@ -365,9 +381,9 @@ Module Core
                 Dim parsedTotal As String = Welmeria.Utilities.Func_ParseSizeFromBytes(totalBytes, True)
 
                 ' The local figures use TotalFreeSpace, which ignores per-user quotas, unlike the
-                ' console figures. The same divide-by-1000 and Maximum-first order apply.
-                Form1.pgbLocalFreeVisualID.Maximum = CInt(totalBytes / 1000)
-                Form1.pgbLocalFreeVisualID.Value = CInt(freeSpaceBytes / 1000)
+                ' console figures. The same divide-by-1000000 and Maximum-first order apply.
+                Form1.pgbLocalFreeVisualID.Maximum = CInt(totalBytes / 1000000)
+                Form1.pgbLocalFreeVisualID.Value = CInt(freeSpaceBytes / 1000000)
 
                 Form1.txtLocalInformationBar.Text = String.Format("Local Location: " & My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\Welmeria PSP Video Converter\Encoded Videos\ (Space Remaining: {0} of {1})", freeSpaceParsed, parsedTotal)
 

@@ -62,12 +62,13 @@ Public Class Form1
             End If
 
 
-            ' Cross-thread checking is turned off so this reader thread can set the bar directly,
-            ' then turned back on.
-            Control.CheckForIllegalCrossThreadCalls = False
-            pgbActive.Value = pgbActive.Maximum
-            Control.CheckForIllegalCrossThreadCalls = True
-            TmrCurrentProgress.Stop()
+            ' The bar and the timer are set on the form's thread; a form already gone is passed
+            ' over.
+            Try
+                Invoke(New MethodInvoker(Sub() pgbActive.Value = pgbActive.Maximum))
+                Invoke(New MethodInvoker(AddressOf TmrCurrentProgress.Stop))
+            Catch ex As Exception
+            End Try
         End Try
     End Sub
 
@@ -83,11 +84,11 @@ Public Class Form1
             ' of the stream and Text.Length throws into the Catch.
             While Text.Length >= 0
 
-                Text = m_Process.StandardError.ReadLine()
-
                 If Text.Length > 0 Then
                     AddText(Text)
                 End If
+
+                Text = m_Process.StandardError.ReadLine()
 
             End While
         Catch
@@ -99,24 +100,24 @@ Public Class Form1
             End If
 
 
-            Control.CheckForIllegalCrossThreadCalls = False
-            pgbActive.Value = pgbActive.Maximum
-            Control.CheckForIllegalCrossThreadCalls = True
-            TmrCurrentProgress.Stop()
+            Try
+                Invoke(New MethodInvoker(Sub() pgbActive.Value = pgbActive.Maximum))
+                Invoke(New MethodInvoker(AddressOf TmrCurrentProgress.Stop))
+            Catch ex As Exception
+            End Try
         End Try
 
     End Sub
 
     ''' <summary>
-    ''' Runs on the reader threads. The line is handed to the UI thread through m_TextToAdd, and
+    ''' Runs on the reader threads. The line is handed to the UI thread as Invoke's argument, and
     ''' Invoke waits until AddTextToTextBox has run. Exceptions from Invoke, such as once the form's
     ''' handle is gone, are dropped.
     ''' </summary>
     Private Sub AddText(ByVal Text As String)
 
         Try
-            m_TextToAdd = Text
-            Invoke(New MethodInvoker(AddressOf AddTextToTextBox))
+            Invoke(New Action(Of String)(AddressOf AddTextToTextBox), Text)
 
         Catch ex As Exception
 
@@ -124,9 +125,9 @@ Public Class Form1
 
     End Sub
 
-    Private Sub AddTextToTextBox()
+    Private Sub AddTextToTextBox(ByVal Text As String)
 
-        txtConsole.AppendText(m_TextToAdd + vbCr + vbLf)
+        txtConsole.AppendText(Text + vbCr + vbLf)
         txtConsole.SelectionStart = txtConsole.Text.Length
 
     End Sub
@@ -314,17 +315,22 @@ Public Class Form1
             ' The thumbnail and the .mp4 use the same base name, so the delete handlers can find
             ' the .THM beside the video.
             Core.CreateVideoThumbnail(lsvLocalFiles.FocusedItem.SubItems(4).Text, My.Computer.FileSystem.SpecialDirectories.MyDocuments & _
-                                      "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & Path.GetFileNameWithoutExtension(lsvLocalFiles.SelectedItems(i).SubItems(1).Text) & ".THM")
+                                      "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvLocalFiles.SelectedItems(i).SubItems(1).Text & ".THM")
 
             m_Process.StartInfo.FileName = My.Application.Info.DirectoryPath & "\EncoderEngine\ffmpeg.exe"
 
             'calls out to the core function to build that actual command line code
             m_Process.StartInfo.Arguments = Core.BuildFileFormat(lsvLocalFiles.FocusedItem.SubItems(4).Text, My.Computer.FileSystem.SpecialDirectories.MyDocuments & _
-                                             "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & Path.GetFileNameWithoutExtension(lsvLocalFiles.SelectedItems(i).SubItems(1).Text) & ".mp4")
+                                             "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvLocalFiles.SelectedItems(i).SubItems(1).Text & ".mp4")
+            ' A setting was missing and has been asked for: nothing is converted.
+            If m_Process.StartInfo.Arguments = "" Then
+                lblApplicationName.Text = "Welmeria PSP Video Converter V1.1"
+                Exit Sub
+            End If
             ' Every output path is kept until Close is clicked. Close copies them all to the
             ' console when the checkbox is set, then clears the list.
             ConvertedFileName.Add(My.Computer.FileSystem.SpecialDirectories.MyDocuments & _
-                                             "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & Path.GetFileNameWithoutExtension(lsvLocalFiles.SelectedItems(i).SubItems(1).Text) & ".mp4")
+                                             "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & lsvLocalFiles.SelectedItems(i).SubItems(1).Text & ".mp4")
 
             With m_Process.StartInfo
 
@@ -356,10 +362,15 @@ Public Class Form1
             ' text and the output file.
             TmrCurrentProgress.Start()
             pgbActive.Value = 0
+            ' Each conversion estimates its own maximum from the first tick.
+            pgbActive.Maximum = 100
 
 
         Catch ex As Exception
-
+            ' No video is selected, or the encoder could not be started.
+            pnlConverting.Visible = False
+            lblApplicationName.Text = "Welmeria PSP Video Converter V1.1"
+            MsgBox("The video could not be converted. Select a video in the list and check that the encoder is installed.", MsgBoxStyle.Exclamation, "Error")
         End Try
 
     End Sub
@@ -395,7 +406,7 @@ Public Class Form1
 
             'creates a string that contains the location of the encoded video
             VideoName = lsvLocalFiles.FocusedItem.SubItems(1).Text
-            OutputFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\Welmeria PSP Video Converter\Encoded Videos\" & VideoName & ".mp4"
+            OutputFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & My.Application.Info.ProductName & "\Encoded Videos\" & VideoName & ".mp4"
 
 
             ' Finds "Duration:" in the first 1000 characters of the console and takes the 8
@@ -455,9 +466,9 @@ Public Class Form1
             If Not matchCase Then
                 textToFind = textToFind.ToLower()
                 s1 = txtConsole.Text.ToLower()
-                FoundAt = s1.IndexOf(textToFind, startPosition, Me.Text.Length)
+                FoundAt = s1.IndexOf(textToFind, startPosition, s1.Length - startPosition)
             Else
-                FoundAt = txtConsole.Text.IndexOf(textToFind, startPosition, Me.Text.Length)
+                FoundAt = txtConsole.Text.IndexOf(textToFind, startPosition, txtConsole.Text.Length - startPosition)
             End If
 
         Else
@@ -506,7 +517,7 @@ Public Class Form1
                 Core.CopyToPSP(My.Settings.DefaultPSPVideoLocation, ConvertedFileName)
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show("Copy Failed", "Error")
         End Try
         ' Only refreshed in this mode; in Convert mode the list holds the files waiting to be
         ' converted.
@@ -668,7 +679,7 @@ Public Class Form1
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
 
         If dlgGetPSPVideoDir.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Only "Video" and "VIDEO" are accepted; any other casing is rejected.
+            ' A folder named Video is accepted in any casing.
             If My.Computer.FileSystem.GetName(dlgGetPSPVideoDir.SelectedPath) = "Video" Then
                 'if the folder ends with Video go ahead
                 txtPSPVideoLocation.Text = dlgGetPSPVideoDir.SelectedPath
@@ -680,7 +691,7 @@ Public Class Form1
                 Catch ex As Exception
                 End Try
                 btnDone.Visible = True
-            ElseIf My.Computer.FileSystem.GetName(dlgGetPSPVideoDir.SelectedPath) = "VIDEO" Then
+            ElseIf My.Computer.FileSystem.GetName(dlgGetPSPVideoDir.SelectedPath).ToUpper() = "VIDEO" Then
                 'if the folder ends with VIDEO go ahead
                 txtPSPVideoLocation.Text = dlgGetPSPVideoDir.SelectedPath
                 'places the location for later use

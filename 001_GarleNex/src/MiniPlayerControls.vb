@@ -100,9 +100,11 @@ Public Class MiniPlayerControls
     Private Sub btnFullScreen_Click(sender As System.Object, e As System.EventArgs) Handles btnFullScreen.Click
         Try
             AppActivate(procID)
-            ' Pauses during the message box, then sends 'f' and resumes with 'p'.
+            ' Pauses during the message box, brings the player back to the front, then sends 'f'
+            ' and resumes with 'p'.
             My.Computer.Keyboard.SendKeys("p", True)
             MessageBox.Show("To exit the fullscreen view press the 'f' key", "Remember", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            AppActivate(procID)
             My.Computer.Keyboard.SendKeys("f", True)
             My.Computer.Keyboard.SendKeys("p", True)
         Catch ex As Exception

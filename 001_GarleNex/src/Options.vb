@@ -18,7 +18,11 @@ Public Class Options
             ' settings and loads the custom theme once already, so the call below runs the loader
             ' a second time.
             cbxEnableCustomTheme.Checked = My.Settings.UseCustomTheme
-            CustomThemeOptionsLoader()
+            ' A background that is gone leaves the window as it is, as in the checkbox's handler.
+            Try
+                CustomThemeOptionsLoader()
+            Catch ex As Exception
+            End Try
 
         Else
             BuiltinThemeOptionsLoader()
@@ -88,8 +92,8 @@ Public Class Options
 
         If dlgGetPSPVideoDir.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            ' The name comparison is case-sensitive, so only "Video" and "VIDEO" are accepted. A
-            ' folder named "video" goes to the warning below.
+            ' A folder named Video is accepted in any casing; any other name goes to the warning
+            ' below.
             If My.Computer.FileSystem.GetName(dlgGetPSPVideoDir.SelectedPath) = "Video" Then
 
 
@@ -104,7 +108,7 @@ Public Class Options
 
                 End Try
 
-            ElseIf My.Computer.FileSystem.GetName(dlgGetPSPVideoDir.SelectedPath) = "VIDEO" Then
+            ElseIf My.Computer.FileSystem.GetName(dlgGetPSPVideoDir.SelectedPath).ToUpper() = "VIDEO" Then
 
                 txtPSPVideoLocation.Text = dlgGetPSPVideoDir.SelectedPath
                 My.Settings.DefaultPSPVideoLocation = dlgGetPSPVideoDir.SelectedPath
@@ -280,8 +284,7 @@ Public Class Options
 
         End Try
         If dlgCustomToolbar.ShowDialog = Windows.Forms.DialogResult.OK Then
-            pnlControlBar.BackgroundImage = Image.FromFile(dlgCustomToolbar.FileName)
-            Form1.pnlControlBar.BackgroundImage = Image.FromFile(dlgCustomToolbar.FileName)
+            Form1.MenuStrip1.BackgroundImage = Image.FromFile(dlgCustomToolbar.FileName)
             txtCustomToolbar.Text = dlgCustomToolbar.FileName
             My.Settings.CustomThemeToolbarLocation = dlgCustomToolbar.FileName
             Core.LoadCustomAppTheme()
@@ -302,7 +305,8 @@ Public Class Options
                 Core.LoadCustomAppTheme()
 
             Else
-                My.Settings.CustomThemeControlLocation = Nothing
+                ' The path that stood before the box was checked is still in its text box.
+                My.Settings.CustomThemeControlLocation = txtCustomControl.Text
                 Core.LoadCustomAppTheme()
             End If
         End If
@@ -319,7 +323,7 @@ Public Class Options
                 Core.LoadMiniPlayerTheme()
             Else
 
-                My.Settings.CustomThemeToolbarLocation = Nothing
+                My.Settings.CustomThemeToolbarLocation = txtCustomToolbar.Text
 
                 Core.LoadCustomAppTheme()
                 Core.LoadMiniPlayerTheme()
@@ -423,8 +427,9 @@ Public Class Options
 
     ''' <summary>
     ''' Applies the stored custom theme to this window, enables the custom group and disables every
-    ''' built-in theme button. CustomThemeBGLocation, and the control bar path unless it is "-1",
-    ''' must name image files Image.FromFile can open, or this throws. Always returns Nothing.
+    ''' built-in theme button. CustomThemeBGLocation must name an image file Image.FromFile can
+    ''' open, or this throws; a control bar image it cannot open gives none, as in
+    ''' Core.LoadCustomAppTheme. Always returns Nothing.
     ''' </summary>
     Public Function CustomThemeOptionsLoader() As String
 
@@ -452,7 +457,11 @@ Public Class Options
         Else
 
             txtCustomControl.Text = My.Settings.CustomThemeControlLocation
-            pnlControlBar.BackgroundImage = Image.FromFile(My.Settings.CustomThemeControlLocation)
+            Try
+                pnlControlBar.BackgroundImage = Image.FromFile(My.Settings.CustomThemeControlLocation)
+            Catch ex As Exception
+                pnlControlBar.BackgroundImage = Nothing
+            End Try
 
         End If
 

@@ -20,7 +20,7 @@ Public Class CopyEngine
                 If Destination.Length + FileName.Length >= 260 Then
                     Throw New System.IO.PathTooLongException
                 End If
-                Func_CopyFile(Location, FileName, Destination, Overwrite)
+                Return Func_CopyFile(Location, FileName, Destination, Overwrite)
             ElseIf My.Computer.FileSystem.DirectoryExists(Location) = True Then
                 Dim FolderName As String = Nothing
                 ' The trailing backslash counts towards the length check below and becomes part of
@@ -29,7 +29,7 @@ Public Class CopyEngine
                 If Destination.Length + FolderName.Length >= 260 Then
                     Throw New System.IO.PathTooLongException
                 End If
-                Func_CopyFolder(Location, FolderName, Destination, Overwrite)
+                Return Func_CopyFolder(Location, FolderName, Destination, Overwrite)
             Else
                 ' Caught by the last handler and reported as xxIOException.
                 Throw New System.IO.IOException

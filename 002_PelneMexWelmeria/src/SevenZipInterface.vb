@@ -38,6 +38,10 @@ Public Class SevenZipInterface
             Return "Fail"
         End Try
         ArchiveProcess.WaitForExit()
+        If ArchiveProcess.ExitCode <> 0 Then
+            XceptionHandler.Show(XceptionHandler.XceptionCodes.xxBackupFailure, My.Application.Info.ProductName, True, False, New Exception("7-Zip exit code " & ArchiveProcess.ExitCode))
+            Return "Fail"
+        End If
         Return "OK"
     End Function
     ''' <summary>
@@ -68,6 +72,10 @@ Public Class SevenZipInterface
             Return "Fail"
         End Try
         ExtractProcess.WaitForExit()
+        If ExtractProcess.ExitCode <> 0 Then
+            XceptionHandler.Show(XceptionHandler.XceptionCodes.xxIOException, My.Application.Info.ProductName, True, False, New Exception("7-Zip exit code " & ExtractProcess.ExitCode))
+            Return "Fail"
+        End If
         Return "OK"
     End Function
     ''' <summary>
@@ -105,6 +113,10 @@ Public Class SevenZipInterface
             Return "Fail"
         End Try
         ArchiveProcess.WaitForExit()
+        If ArchiveProcess.ExitCode <> 0 Then
+            XceptionHandler.Show(XceptionHandler.XceptionCodes.xxBackupFailure, My.Application.Info.ProductName, True, False, New Exception("7-Zip exit code " & ArchiveProcess.ExitCode))
+            Return "Fail"
+        End If
         Return "OK"
     End Function
     ''' <summary>
@@ -120,10 +132,10 @@ Public Class SevenZipInterface
         Dim DiffFileRename As String = Nothing
         If ArchiveLocation.Length = 3 Then
             DestinationArchivePath = ArchiveLocation & ArchiveFileName & ".7z"
-            DiffFileRename = ArchiveFileName & "_" & My.Computer.Clock.LocalTime.Year & "_" & My.Computer.Clock.LocalTime.DayOfYear & "-" & My.Computer.Clock.LocalTime.Hour & My.Computer.Clock.LocalTime.Minute & My.Computer.Clock.LocalTime.Second & "_DIFF"
+            DiffFileRename = ArchiveFileName & "_" & My.Computer.Clock.LocalTime.Year & "_" & My.Computer.Clock.LocalTime.DayOfYear & "-" & My.Computer.Clock.LocalTime.ToString("HHmmss") & "_DIFF"
         Else
             DestinationArchivePath = ArchiveLocation & "\" & ArchiveFileName & ".7z"
-            DiffFileRename = "\" & ArchiveFileName & "_" & My.Computer.Clock.LocalTime.Year & "_" & My.Computer.Clock.LocalTime.DayOfYear & "-" & My.Computer.Clock.LocalTime.Hour & My.Computer.Clock.LocalTime.Minute & My.Computer.Clock.LocalTime.Second & "_DIFF"
+            DiffFileRename = "\" & ArchiveFileName & "_" & My.Computer.Clock.LocalTime.Year & "_" & My.Computer.Clock.LocalTime.DayOfYear & "-" & My.Computer.Clock.LocalTime.ToString("HHmmss") & "_DIFF"
         End If
         If FileIO.FileSystem.FileExists(ArchiveLocation & "\" & ArchiveFileName & ".7z") = True Then
             Dim ItemsToArchive As String = Nothing
@@ -146,11 +158,15 @@ Public Class SevenZipInterface
                 Return "Fail"
             End Try
             ArchiveProcess.WaitForExit()
+            If ArchiveProcess.ExitCode <> 0 Then
+                XceptionHandler.Show(XceptionHandler.XceptionCodes.xxBackupFailure, My.Application.Info.ProductName, True, False, New Exception("7-Zip exit code " & ArchiveProcess.ExitCode))
+                Return "Fail"
+            End If
             If FileIO.FileSystem.GetFileInfo(ArchiveLocation & DiffFileRename & ".7z").Length = 32 Then
                 FileIO.FileSystem.DeleteFile(ArchiveLocation & DiffFileRename & ".7z", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
             End If
         Else
-            Func_CreateArchive(FileFolderList, ArchiveFileName, ArchiveLocation, "7z", Nothing, ArchiveCompressionLevel)
+            Return Func_CreateArchive(FileFolderList, ArchiveFileName, ArchiveLocation, "7z", Nothing, ArchiveCompressionLevel)
         End If
         Return "OK"
     End Function

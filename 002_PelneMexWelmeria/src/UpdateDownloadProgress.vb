@@ -31,7 +31,10 @@ Public Class UpdateDownloadProgress
 
     Function UpdateDownloadProgressCallback(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs) As String
 
-        DP.ProgressBar1.Maximum = CInt(e.TotalBytesToReceive / 1000)
+        ' Progress restarts the timeout. A server that sends no length gives -1 as the total, and the
+        ' bar then follows what has arrived.
+        DP.Timeout = 0
+        DP.ProgressBar1.Maximum = CInt(Math.Max(e.TotalBytesToReceive, e.BytesReceived) / 1000)
         DP.ProgressBar1.Value = CInt(e.BytesReceived / 1000)
         DP.lblTProg.Text = String.Format("Downloaded {0} of {1}", Utilities.Func_ParseSizeFromBytes(e.BytesReceived, True), Utilities.Func_ParseSizeFromBytes(e.TotalBytesToReceive, True))
         DP.lblHeader.Text = String.Format("Downloading Update - {0}% Complete", e.ProgressPercentage)
@@ -40,7 +43,9 @@ Public Class UpdateDownloadProgress
     End Function
 
     Function UpdateDownloadCompletedCallback(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs) As String
-        If DP.ProgressBar1.Maximum = DP.ProgressBar1.Value Then
+        ' A full bar is a finished download unless it was cancelled or failed; without a length the
+        ' bar is always full.
+        If DP.ProgressBar1.Maximum = DP.ProgressBar1.Value AndAlso e.Cancelled = False AndAlso e.Error Is Nothing Then
             VDialog.Show(DP.appname + " will have to be closed to install the update", DP.appname, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Try
                 My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Welmeria Home\" + DP.appname + "\UpdateBin\Update_" & DP.curVerInt & ".Update", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
@@ -63,6 +68,8 @@ Public Class UpdateDownloadProgress
     End Function
 
     Public Shared Function ShowProgress(ByVal ApplicationName As String, ByVal CurrentApplicationVersion As String, ByVal NewApplicationVersion As String, ByVal FileURL As String, ByVal FileDestination As String, ByVal ApplicationUninstallerLocation As String, ByVal applicationProcessName As String, ByVal UpdateIsPatch As Boolean, ByVal SuppressDialogs As Boolean, ByVal UpdateVersionCode As Integer, ByVal ApplicationWebsite As String) As String
+        ' Closing the window after a download disposed it, so the next download gets a new one.
+        If DP.IsDisposed Then DP = New UpdateDownloadProgress
         DP.lblAppName.Text = ApplicationName
         DP.lblCurVer.Text = CurrentApplicationVersion
         DP.lblNewVer.Text = NewApplicationVersion

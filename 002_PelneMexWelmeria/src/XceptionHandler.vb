@@ -150,6 +150,9 @@ Public Class XceptionHandler
         ' Built even when the dialog is suppressed, because the log entry below needs the title,
         ' description and severity.
         Dim ErrorOutput As ArrayList = ErrorCodeGenerator(WelmeriaError)
+        ' A caller with no exception object gets a plain one, as some callers pass themselves, so
+        ' the dialog and the log have one.
+        If ExceptionInformation Is Nothing Then ExceptionInformation = New Exception
         If SuppressErrorDialog = False Then
             With ErrorDialog
                 .WindowTitle = AppName & " Error"
@@ -157,8 +160,7 @@ Public Class XceptionHandler
                 .Buttons = New VDialogButton() {New VDialogButton(VDialogResult.OK)}
                 .MainIcon = VDialogIcon.Error
                 .DefaultButton = VDialogDefaultButton.First
-                ' The exception message is shown only when details are not hidden. In that branch
-                ' ExceptionInformation must not be Nothing.
+                ' The exception message is shown only when details are not hidden.
                 If HideDetailedErrorMessages = True Then
                     .Content = CStr(ErrorOutput(1))
                 Else
