@@ -1,11 +1,10 @@
 Imports System.Windows.Forms.DialogResult
 Imports Microsoft.Win32.Registry
-Imports Microsoft.VisualBasic.Compatibility
 Imports System.IO
 Imports System.Security.Permissions
 Imports System.Security.Cryptography
 Imports System.Runtime.Serialization.Formatters.Binary
-Imports XceptionHandler.XceptionHandler
+Imports PelneMex.Welmeria.XceptionHandler
 Public Class Utilities
 
     Public Shared Function Func_OpenInExplorer(ByVal location As String) As Process
@@ -141,16 +140,16 @@ Public Class Utilities
 
         Dim ListedLocations As New ArrayList
 
-        Dim year, shen As Integer
+        Dim FileIndex, FolderIndex As Integer
 
         ' Files are all listed before directories, and every entry is a full path. There is no
         ' Try, so a missing location throws to the caller.
-        For year = 0 To My.Computer.FileSystem.GetFiles(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"}).Count - 1
-            ListedLocations.Add(My.Computer.FileSystem.GetFiles(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"})(year))
+        For FileIndex = 0 To My.Computer.FileSystem.GetFiles(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"}).Count - 1
+            ListedLocations.Add(My.Computer.FileSystem.GetFiles(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"})(FileIndex))
         Next
 
-        For shen = 0 To My.Computer.FileSystem.GetDirectories(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"}).Count - 1
-            ListedLocations.Add(My.Computer.FileSystem.GetDirectories(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"})(shen))
+        For FolderIndex = 0 To My.Computer.FileSystem.GetDirectories(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"}).Count - 1
+            ListedLocations.Add(My.Computer.FileSystem.GetDirectories(LocationToGetList, FileIO.SearchOption.SearchAllSubDirectories, New String() {"*.*"})(FolderIndex))
         Next
 
         Return ListedLocations
