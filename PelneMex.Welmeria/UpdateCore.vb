@@ -16,7 +16,6 @@ Public Class UpdateCore
     Public Shared Function Func_GetUpdateConfig(ByVal URLRoot As String, ByVal CurrentVersionInteger As Integer, ByVal SuppressDialogs As Boolean, ByVal ApplicationName As String, ByVal ApplicationWebsiteURL As String, Optional ByVal TimeOutValue As Integer = 10000, Optional ByVal URLPassword As String = Nothing, Optional ByVal URLUserName As String = Nothing) As String
         Dim UpdateFileURL As String = Nothing
         Dim UpdateFileName As String = Nothing
-        UpdateFileName = Nothing
         UpdateFileName = "Update_" & CurrentVersionInteger & ".Update"
         UpdateFileURL = URLRoot & UpdateFileName
         Try
@@ -40,7 +39,7 @@ Public Class UpdateCore
     REM ****************************************************************************
     Public Shared Function Func_CheckForUpdates(ByVal SuppressDialogs As Boolean, ByVal RegistryLocation As String, Optional ByVal TimeOutValue As Integer = 10000, Optional ByVal URLPassword As String = Nothing, Optional ByVal URLUserName As String = Nothing) As String
         Dim UpdateDialog As New VDialog
-        Dim ActivitySublog As String = "><"
+        Dim UpdateFileDelimiter As String = "><"
         Dim ApplicationVersionString As String = Nothing
         Dim ApplicationVersionInteger As Integer = Nothing
         Dim ApplicationName As String = Nothing
@@ -49,17 +48,15 @@ Public Class UpdateCore
         Dim ApplicationURL As String = Nothing
         Dim ApplicationWebsiteString As String = Nothing
 
-        Dim ApplicationUpdateLastCheck As String = Nothing
         Dim ApplicationInstallerSize As Long = Nothing
-        Dim ApplicationCheckListFile As String = Nothing
+        Dim ApplicationInstallerURL As String = Nothing
 
         Dim UpdateConfig As String
         Dim UpdateMode As String = Nothing
         Dim UpdateVersionInteger As Integer = Nothing
 
-        Dim UpdateExistsLocally As Boolean = Nothing
+        Dim UpdateIsPatch As Boolean = Nothing
         Dim LocalInstallerLocation As String = Nothing
-        Dim LocalInstallerSize As Long = Nothing
         Try
             ApplicationVersionString = My.Computer.Registry.GetValue(RegistryLocation, "ApplicationVersionString", Nothing)
             ApplicationVersionInteger = My.Computer.Registry.GetValue(RegistryLocation, "ApplicationVersionInteger", Nothing)
@@ -80,14 +77,14 @@ Public Class UpdateCore
         SevenZipInterface.Func_ExtractArchive(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\Update_" & ApplicationVersionInteger & ".Update", My.Computer.FileSystem.SpecialDirectories.Temp, True)
         Try
             Using ParseUpdateFile As New FileIO.TextFieldParser(My.Computer.FileSystem.SpecialDirectories.Temp & "\Update.dat")
-                ParseUpdateFile.SetDelimiters(ActivitySublog)
+                ParseUpdateFile.SetDelimiters(UpdateFileDelimiter)
                 Do While Not ParseUpdateFile.EndOfData
                     ReceivedUpdateFileLine = ParseUpdateFile.ReadFields()
                     UpdateMode = ReceivedUpdateFileLine(0)
                     UpdateVersionInteger = ReceivedUpdateFileLine(1)
-                    ApplicationCheckListFile = ReceivedUpdateFileLine(2)
+                    ApplicationInstallerURL = ReceivedUpdateFileLine(2)
                     ApplicationInstallerSize = ReceivedUpdateFileLine(3)
-                    UpdateExistsLocally = ReceivedUpdateFileLine(4)
+                    UpdateIsPatch = ReceivedUpdateFileLine(4)
                 Loop
             End Using
         Catch ex As Exception
@@ -140,10 +137,8 @@ Public Class UpdateCore
                     XceptionHandler.Show(XceptionHandler.XceptionCodes.xxUnknown, ApplicationName, False, False, ex)
                 End Try
                 If ReleaseInformation.ShowDialog = Windows.Forms.DialogResult.Yes Then
-                    LocalInstallerLocation = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationCheckListFile)
+                    LocalInstallerLocation = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationInstallerURL)
                     If My.Computer.FileSystem.FileExists(LocalInstallerLocation) = True Then
-                        LocalInstallerSize = ApplicationInstallerSize
-                        ApplicationUpdateLastCheck = Utilities.Func_ParseSizeFromBytes(LocalInstallerSize, True)
                         If My.Computer.FileSystem.GetFileInfo(LocalInstallerLocation).Length = ApplicationInstallerSize Then
                             With UpdateDialog
                                 .WindowTitle = ApplicationName & " Question"
@@ -159,15 +154,15 @@ Public Class UpdateCore
                             End With
                             If UpdateDialog.Show() = VDialogResult.OK Then 'Since they already have it
                                 VDialog.Show(ApplicationName & " will have to be closed to install the update", ApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                Func_InstallNewVersion(LocalInstallerLocation, ApplicationUninstallerLocation, ApplicationProcessName, UpdateExistsLocally, SuppressDialogs, ApplicationName)
+                                Func_InstallNewVersion(LocalInstallerLocation, ApplicationUninstallerLocation, ApplicationProcessName, UpdateIsPatch, SuppressDialogs, ApplicationName)
                             Else
-                                UpdateDownloadProgress.ShowProgress(ApplicationName, ApplicationVersionString, UpdateMode, ApplicationCheckListFile, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationCheckListFile), ApplicationUninstallerLocation, ApplicationProcessName, UpdateExistsLocally, SuppressDialogs, ApplicationVersionInteger, ApplicationWebsiteString)
+                                UpdateDownloadProgress.ShowProgress(ApplicationName, ApplicationVersionString, UpdateMode, ApplicationInstallerURL, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationInstallerURL), ApplicationUninstallerLocation, ApplicationProcessName, UpdateIsPatch, SuppressDialogs, ApplicationVersionInteger, ApplicationWebsiteString)
                             End If
                         Else
-                            UpdateDownloadProgress.ShowProgress(ApplicationName, ApplicationVersionString, UpdateMode, ApplicationCheckListFile, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationCheckListFile), ApplicationUninstallerLocation, ApplicationProcessName, UpdateExistsLocally, SuppressDialogs, ApplicationVersionInteger, ApplicationWebsiteString)
+                            UpdateDownloadProgress.ShowProgress(ApplicationName, ApplicationVersionString, UpdateMode, ApplicationInstallerURL, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationInstallerURL), ApplicationUninstallerLocation, ApplicationProcessName, UpdateIsPatch, SuppressDialogs, ApplicationVersionInteger, ApplicationWebsiteString)
                         End If
                     Else
-                        UpdateDownloadProgress.ShowProgress(ApplicationName, ApplicationVersionString, UpdateMode, ApplicationCheckListFile, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationCheckListFile), ApplicationUninstallerLocation, ApplicationProcessName, UpdateExistsLocally, SuppressDialogs, ApplicationVersionInteger, ApplicationWebsiteString)
+                        UpdateDownloadProgress.ShowProgress(ApplicationName, ApplicationVersionString, UpdateMode, ApplicationInstallerURL, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\" & ApplicationName & "\UpdateBin\" & My.Computer.FileSystem.GetName(ApplicationInstallerURL), ApplicationUninstallerLocation, ApplicationProcessName, UpdateIsPatch, SuppressDialogs, ApplicationVersionInteger, ApplicationWebsiteString)
                     End If
                 Else
                     Return "User Cancelled Update"
@@ -197,7 +192,7 @@ Public Class UpdateCore
                 Uninstall.WaitForExit()
             Catch ex As Exception
                 XceptionHandler.Show(XceptionHandler.XceptionCodes.xxUninstallFailure, ApplicationName, True, SuppressDialogs, ex)
-                If VDialog.Show("The Uninstaller could not be found would you like to continue anyway?" & Chr(13) & Chr(10) & "Note: This is not recommended", "Unistaller is missing", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+                If VDialog.Show("The Uninstaller could not be found would you like to continue anyway?" & vbCrLf & "Note: This is not recommended", "Unistaller is missing", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                     Return "Failure " & ex.Message
                 End If
             End Try
