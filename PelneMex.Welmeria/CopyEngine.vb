@@ -12,8 +12,7 @@ Public Class CopyEngine
     Public Shared Function Func_CopyEngineInterface(ByVal Location As String, ByVal Destination As String, ByVal Overwrite As Boolean) As String
         Try
             If My.Computer.FileSystem.FileExists(Location) = True Then
-                Dim FileName As String = Nothing
-                FileName = System.IO.Path.GetFileName(Location)
+                Dim FileName As String = System.IO.Path.GetFileName(Location)
                 ' 260 is the Windows MAX_PATH limit, which counts the terminating null, so the
                 ' joined path may be at most 259 characters. Example: a 250-character destination
                 ' plus a 10-character name gives 260 and is rejected.
@@ -22,10 +21,9 @@ Public Class CopyEngine
                 End If
                 Return Func_CopyFile(Location, FileName, Destination, Overwrite)
             ElseIf My.Computer.FileSystem.DirectoryExists(Location) = True Then
-                Dim FolderName As String = Nothing
                 ' The trailing backslash counts towards the length check below and becomes part of
                 ' the target path.
-                FolderName = My.Computer.FileSystem.GetName(Location) & "\"
+                Dim FolderName As String = My.Computer.FileSystem.GetName(Location) & "\"
                 If Destination.Length + FolderName.Length >= 260 Then
                     Throw New System.IO.PathTooLongException
                 End If

@@ -21,10 +21,10 @@ Public Class SevenZipInterface
         Dim ItemsToArchive As String = Nothing
         Dim ArchiveProcess As New Process
         For Each Item In FileFolderList
-            ItemsToArchive += Chr(34) & CStr(Item) & Chr(34) & " "
+            ItemsToArchive += ControlChars.Quote & CStr(Item) & ControlChars.Quote & " "
         Next
         Try
-            ArchiveProcess.StartInfo.Arguments = " a " & ArchiveSplitSize & " -t" & ArchiveCompressionType & " -mx" & ArchiveCompressionLevel & " " & Chr(34) & DestinationArchivePath & Chr(34) & " " & ItemsToArchive
+            ArchiveProcess.StartInfo.Arguments = " a " & ArchiveSplitSize & " -t" & ArchiveCompressionType & " -mx" & ArchiveCompressionLevel & " " & ControlChars.Quote & DestinationArchivePath & ControlChars.Quote & " " & ItemsToArchive
         Catch Ex As Exception
             XceptionHandler.Show(XceptionHandler.XceptionCodes.xxInvalidArgumentException, My.Application.Info.ProductName, False, False, Ex)
             Return "Fail"
@@ -53,10 +53,10 @@ Public Class SevenZipInterface
     Public Shared Function Func_ExtractArchive(ByVal ArchiveLocation As String, ByVal ExtractionPath As String, Optional ByVal BlindExtract As Boolean = False) As String
         Dim ExtractProcess As New Process
         Try
-            ExtractProcess.StartInfo.Arguments = " x " & Chr(34) & ArchiveLocation & Chr(34) & " -o" & Chr(34) & ExtractionPath & Chr(34)
+            ExtractProcess.StartInfo.Arguments = " x " & ControlChars.Quote & ArchiveLocation & ControlChars.Quote & " -o" & ControlChars.Quote & ExtractionPath & ControlChars.Quote
 
             If BlindExtract = True Then
-                ExtractProcess.StartInfo.Arguments = " x " & Chr(34) & ArchiveLocation & Chr(34) & " -y" & " -o" & Chr(34) & ExtractionPath & Chr(34)
+                ExtractProcess.StartInfo.Arguments = " x " & ControlChars.Quote & ArchiveLocation & ControlChars.Quote & " -y" & " -o" & ControlChars.Quote & ExtractionPath & ControlChars.Quote
             End If
 
         Catch Ex As Exception
@@ -96,10 +96,10 @@ Public Class SevenZipInterface
         Dim ItemsToArchive As String = Nothing
         Dim ArchiveProcess As New Process
         For Each Item In FileFolderList
-            ItemsToArchive += Chr(34) & CStr(Item) & Chr(34) & " "
+            ItemsToArchive += ControlChars.Quote & CStr(Item) & ControlChars.Quote & " "
         Next
         Try
-            ArchiveProcess.StartInfo.Arguments = " a -sfx7zRB.sfx -t7z -mx" & ArchiveCompressionLevel & " " & Chr(34) & DestinationArchivePath & ".exe" & Chr(34) & " " & ItemsToArchive
+            ArchiveProcess.StartInfo.Arguments = " a -sfx7zRB.sfx -t7z -mx" & ArchiveCompressionLevel & " " & ControlChars.Quote & DestinationArchivePath & ".exe" & ControlChars.Quote & " " & ItemsToArchive
         Catch Ex As Exception
             XceptionHandler.Show(XceptionHandler.XceptionCodes.xxInvalidArgumentException, My.Application.Info.ProductName, False, False, Ex)
             Return "Fail"
@@ -141,10 +141,10 @@ Public Class SevenZipInterface
             Dim ItemsToArchive As String = Nothing
             Dim ArchiveProcess As New Process
             For Each Item In FileFolderList
-                ItemsToArchive += Chr(34) & CStr(Item) & Chr(34) & " "
+                ItemsToArchive += ControlChars.Quote & CStr(Item) & ControlChars.Quote & " "
             Next
             Try
-                ArchiveProcess.StartInfo.Arguments = " a " & Chr(34) & ArchiveLocation & "\" & ArchiveFileName & ".7z" & Chr(34) & " -u- -mx" & ArchiveCompressionLevel & " -up0q3x2z0!" & Chr(34) & ArchiveLocation & DiffFileRename & ".7z" & Chr(34) & " " & ItemsToArchive
+                ArchiveProcess.StartInfo.Arguments = " a " & ControlChars.Quote & ArchiveLocation & "\" & ArchiveFileName & ".7z" & ControlChars.Quote & " -u- -mx" & ArchiveCompressionLevel & " -up0q3x2z0!" & ControlChars.Quote & ArchiveLocation & DiffFileRename & ".7z" & ControlChars.Quote & " " & ItemsToArchive
             Catch Ex As Exception
                 XceptionHandler.Show(XceptionHandler.XceptionCodes.xxInvalidArgumentException, My.Application.Info.ProductName, False, False, Ex)
                 Return "Fail"

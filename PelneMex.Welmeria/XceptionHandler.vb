@@ -170,10 +170,9 @@ Public Class XceptionHandler
                 .Show()
             End With
         End If
-        ' The severity was stored as a boxed Integer and goes through String and back to Integer
-        ' before the cast to TraceEventType. The log text is "title - description", for example
-        ' "File Missing - The specified file could not be found".
-        My.Application.Log.WriteException(ExceptionInformation, CType(CInt(CStr(ErrorOutput(2))), TraceEventType), CStr(ErrorOutput(0)) & " - " & CStr(ErrorOutput(1)))
+        ' The severity was stored as a boxed Integer. The log text is "title - description", for
+        ' example "File Missing - The specified file could not be found".
+        My.Application.Log.WriteException(ExceptionInformation, CType(ErrorOutput(2), TraceEventType), CStr(ErrorOutput(0)) & " - " & CStr(ErrorOutput(1)))
         ' Mono neither flushes the log file when the program ends nor lets a second log writer (one
         ' per thread) open it, so the entry is written out and the file let go; the next entry
         ' opens it again.
