@@ -68,7 +68,7 @@ Public NotInheritable Class About
         Me.Close()
     End Sub
 
-    Private Sub RichTextBox1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles rtbDescription.LinkClicked
+    Private Sub rtbDescription_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles rtbDescription.LinkClicked
         ' If the browser process fails to start, only the error message is shown.
         Try
             Dim myprocess As New System.Diagnostics.Process()

@@ -59,7 +59,7 @@ Public Class MiniPlayerControls
     Function PlayFile(ByVal FileLocation As String) As String
         ' Quotes keep paths with spaces intact. Shell returns at once and its process ID is what
         ' every button activates.
-        procID = Shell(My.Application.Info.DirectoryPath + "\EncoderEngine\ffplay.exe -fast " + Chr(34) + FileLocation + Chr(34), AppWinStyle.MinimizedFocus, False, -1)
+        procID = Shell(My.Application.Info.DirectoryPath + "\EncoderEngine\ffplay.exe -fast " + ControlChars.Quote + FileLocation + ControlChars.Quote, AppWinStyle.MinimizedFocus, False, -1)
         ' The trailing spaces separate the end from the start while scrolling.
         TextBox1.Text = "Now Playing: " + System.IO.Path.GetFileName(FileLocation) + "  "
         Me.Show()
@@ -68,7 +68,7 @@ Public Class MiniPlayerControls
     End Function
 
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnPlayPause.Click
+    Private Sub btnPlayPause_Click(sender As System.Object, e As System.EventArgs) Handles btnPlayPause.Click
         Try
             ' Keys go to the foreground window, so the player must be activated first; if that
             ' fails the player is gone and this window closes.
@@ -79,7 +79,7 @@ Public Class MiniPlayerControls
         End Try
     End Sub
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles btnRW.Click
+    Private Sub btnRW_Click(sender As System.Object, e As System.EventArgs) Handles btnRW.Click
         Try
             AppActivate(procID)
             My.Computer.Keyboard.SendKeys("{left}", True)
@@ -88,7 +88,7 @@ Public Class MiniPlayerControls
         End Try
     End Sub
 
-    Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles btnFF.Click
+    Private Sub btnFF_Click(sender As System.Object, e As System.EventArgs) Handles btnFF.Click
         Try
             AppActivate(procID)
             My.Computer.Keyboard.SendKeys("{right}", True)

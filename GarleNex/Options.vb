@@ -5,7 +5,7 @@ Public Class Options
 
     Private Sub Options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        'load the stup ation
+        'load the startup options
 
         cbxStartupUpdateCheck.Checked = My.Settings.StartUpdateCheck
         ' Keeps the hint text from the designer when no folder has been stored.
@@ -14,9 +14,9 @@ Public Class Options
         End If
 
         If My.Settings.UseCustomTheme = True Then
-            ' Setting Checked to True here raises CheckBox1_CheckedChanged, which saves the
-            ' settings and loads the custom theme once already, so the call below runs the loader
-            ' a second time.
+            ' Setting Checked to True here raises cbxEnableCustomTheme_CheckedChanged, which saves
+            ' the settings and loads the custom theme once already, so the call below runs the
+            ' loader a second time.
             cbxEnableCustomTheme.Checked = My.Settings.UseCustomTheme
             ' A background that is gone leaves the window as it is, as in the checkbox's handler.
             Try
@@ -133,7 +133,7 @@ Public Class Options
     ''' Apart from the custom theme checkbox, this is the only place that writes the settings to
     ''' disk.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         My.Settings.Save()
         Me.Close()
@@ -152,7 +152,7 @@ Public Class Options
     ''' BuiltinThemeOptionsLoader. Pairs 2/3, 4/5 and 6/7 share the same background and control bar
     ''' images.
     ''' </summary>
-    Private Sub rdbTheme2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub rdbTheme_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles rdbTheme7.CheckedChanged, rdbTheme4.CheckedChanged, rdbTheme2.CheckedChanged, rdbTheme1.CheckedChanged, _
      rdbTheme5.CheckedChanged, rdbTheme6.CheckedChanged, rdbTheme0.CheckedChanged, rdbTheme3.CheckedChanged
         If rdbTheme0.Checked Then
@@ -300,7 +300,7 @@ Public Class Options
                 pnlControlBar.BackgroundImage = Nothing
                 ' Stored as the "-1" marker that CustomThemeOptionsLoader reads as "no control bar
                 ' image".
-                My.Settings.CustomThemeControlLocation = CInt(-1)
+                My.Settings.CustomThemeControlLocation = "-1"
 
                 Core.LoadCustomAppTheme()
 
@@ -317,7 +317,7 @@ Public Class Options
 
             If cbxNoToolbar.Checked Then
 
-                My.Settings.CustomThemeToolbarLocation = CInt(-1)
+                My.Settings.CustomThemeToolbarLocation = "-1"
 
                 Core.LoadCustomAppTheme()
                 Core.LoadMiniPlayerTheme()
@@ -331,7 +331,7 @@ Public Class Options
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxEnableCustomTheme.CheckedChanged
+    Private Sub cbxEnableCustomTheme_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxEnableCustomTheme.CheckedChanged
         ' Saved at once, unlike the other options, which wait for OK.
         My.Settings.UseCustomTheme = cbxEnableCustomTheme.Checked
         My.Settings.Save()
@@ -356,7 +356,7 @@ Public Class Options
 
     ''' <summary>
     ''' Applies the stored built-in theme to this window, disables the custom group and enables
-    ''' every theme button. Checking a radio button here also raises rdbTheme2_CheckedChanged, which
+    ''' every theme button. Checking a radio button here also raises rdbTheme_CheckedChanged, which
     ''' writes the setting back and reloads the app theme. For a value outside 0 to 7 the images
     ''' stay as they are and no button is checked, but the text colours are still reset. Always
     ''' returns Nothing.
@@ -439,8 +439,8 @@ Public Class Options
         Me.BackgroundImage = Image.FromFile(My.Settings.CustomThemeBGLocation)
         txtCustomBG.Text = My.Settings.CustomThemeBGLocation
 
-        ' The "-1" text marks "no image". The None buttons store CInt(-1), which is held as this
-        ' text, and the later branches compare against it.
+        ' The "-1" text marks "no image". The None buttons store it, and the later branches compare
+        ' against it.
         If My.Settings.CustomThemeToolbarLocation = "-1" Then
             ' Checking this box raises cbxNoToolbar_CheckedChanged, which writes "-1" back and
             ' reloads the app and mini player themes while this window is still loading.

@@ -4,7 +4,7 @@ Public Class VideoProperties
         Me.Close()
     End Sub
 
-    Private Sub FilePropertiesDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub VideoProperties_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Callers must fill txtName before Load; VB treats an empty string as Nothing, so the
         ' dialog closes.
