@@ -204,7 +204,6 @@ Module Core
         ' Clears lsvPSPFiles and refills it from every .mp4 under PSPVideoRoot, subfolders
         ' included, then shows the space on that drive. A failure for one file shows its message
         ' and the next file is tried; any other failure ends the load.
-        Dim FileName As String
         Try
             'For some reason, we have to make sure all the items are removed before continuing
             Form1.lsvPSPFiles.Items.Clear()
@@ -285,7 +284,6 @@ Module Core
                 .pgbPSPFreeVisualID.Maximum = CInt(totalBytes / 1000000)
                 .pgbPSPFreeVisualID.Value = CInt(freeSpaceBytes / 1000000)
 
-                FileName = Nothing
                 Exit Function
             End With
 
@@ -298,8 +296,6 @@ Module Core
             Else
                 MsgBox("Error in loading the psp files, check you psp is connected to the computer and that you have selected the correct drive letter", MsgBoxStyle.OkOnly, "No PSP Found")
             End If
-
-            FileName = Nothing
         End Try
     End Function
 
@@ -308,7 +304,6 @@ Module Core
     ''' without a message.
     ''' </summary>
     Public Function loadEncodedPCFiles() As String
-        Dim FileName As String
         Try
             'For some reason, we have to make sure all the items are removed before continuing
             Form1.lsvLocalFiles.Items.Clear()
@@ -387,14 +382,12 @@ Module Core
 
                 Form1.txtLocalInformationBar.Text = String.Format("Local Location: " & My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Welmeria Home\Welmeria PSP Video Converter\Encoded Videos\ (Space Remaining: {0} of {1})", freeSpaceParsed, parsedTotal)
 
-                FileName = Nothing
                 Exit Function
             End With
         Catch ex As Exception
             ' Any failure here, such as a missing Encoded Videos folder, shows the same message as
             ' the console list.
             MsgBox("Error in loading the psp files, check you psp is connected to the computer and that you have selected the correct drive letter",MsgBoxStyle.OkOnly,"No PSP Found")
-            FileName = Nothing
             Exit Function
         End Try
 
@@ -795,7 +788,7 @@ Module Core
     ''' throws FileNotFoundException at the Length read, before the dialog opens.
     ''' </summary>
     Public Function ShowFileProperties(ByVal Location As String,ByVal PreviewImage As Bitmap) As String
-        Dim distross As Long = 0
+        Dim FileSizeBytes As Long = 0
         Dim fileName As String = System.IO.Path.GetFileNameWithoutExtension(Location)
         Dim fileBasic As New FileInfo(Location)
 
@@ -805,8 +798,8 @@ Module Core
             .txtLocation.Text = Location
 
 
-            distross = fileBasic.Length
-            .txtSize.Text = Welmeria.Utilities.Func_ParseSizeFromBytes(distross, False) & "  ( " & distross & " Bytes )"
+            FileSizeBytes = fileBasic.Length
+            .txtSize.Text = Welmeria.Utilities.Func_ParseSizeFromBytes(FileSizeBytes, False) & "  ( " & FileSizeBytes & " Bytes )"
             ' The dates are turned into text using the current culture.
             .txtCreated.Text = fileBasic.CreationTime
             .txtModified.Text = fileBasic.LastWriteTime

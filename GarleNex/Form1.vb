@@ -15,10 +15,8 @@ Public Class Form1
     Private m_Process As Process
     Private m_OutputThread As Thread
     Private m_ErrorThread As Thread
-    Private m_TextToAdd As String = Nothing
 
     Dim i As Integer
-    Dim j As Integer
     Dim ConvertedFileName As ArrayList = New ArrayList
     Dim CopyDone As Boolean = False
 
@@ -375,14 +373,12 @@ Public Class Form1
 
     End Sub
 
-    Private Sub tmrEstimateProgress_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TmrCurrentProgress.Tick
-        Dim VideoResolution As Integer
+    Private Sub TmrCurrentProgress_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TmrCurrentProgress.Tick
+        Dim VideoBitrate As Integer
         Dim VideoLength As Long
         Dim vLengthOutput As String 'the only way I can think to get a consistent progress is to read the output text box
         Dim VideoName As String
         Dim OutputFile As String
-        Dim OK As Boolean
-        OK = True
         Try
             'set the defaults
             VideoLength = 0
@@ -392,13 +388,13 @@ Public Class Form1
             If rdbLow.Checked Then
                 ' The quality values weight the size estimate below. With no quality checked the
                 ' value stays 0 and this message comes up on every tick.
-                VideoResolution = 100
+                VideoBitrate = 100
             ElseIf rdbMedium.Checked Then
-                VideoResolution = 350
+                VideoBitrate = 350
             ElseIf rdbHigh.Checked Then
-                VideoResolution = 768
+                VideoBitrate = 768
             ElseIf rdbVeryHigh.Checked Then
-                VideoResolution = 1250
+                VideoBitrate = 1250
             Else
                 MsgBox("Please select the video quality", MsgBoxStyle.Exclamation, "Select video quality")
             End If
@@ -419,7 +415,7 @@ Public Class Form1
             ' Scales the seconds by the quality value plus the audio rate. 150 seconds at Medium
             ' (350) with 64 selected gives 150 * 414 = 62,100. An empty cbxBitRate makes CDbl
             ' throw into the outer Catch.
-            VideoLength = CLng(VideoLength * (VideoResolution + CDbl(cbxBitRate.Text)))
+            VideoLength = CLng(VideoLength * (VideoBitrate + CDbl(cbxBitRate.Text)))
 
             ' The maximum only grows. An estimate no larger than the current maximum leaves it
             ' alone.
@@ -430,7 +426,7 @@ Public Class Form1
                 Select Case rdbFPS15.Checked
                     Case False
                         pgbActive.Maximum = VideoLength / 7.75 'this value was based on testing
-                    Case OK
+                    Case True
                         pgbActive.Maximum = VideoLength / 3.75 'this value was based on testing
                     Case Else
                         pgbActive.Maximum = VideoLength
